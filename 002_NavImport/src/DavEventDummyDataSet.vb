@@ -1,0 +1,2 @@
+Partial Class DavEventDummyDataSet
+End Class
