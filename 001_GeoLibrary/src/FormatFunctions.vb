@@ -1,4 +1,4 @@
-Public Module FormatFunctions
+Public Module CrsFiles
 
     ''' <summary>Parses a string of angle in DMS format to degree radians</summary>
     ''' <param name="text">The string of angle</param>

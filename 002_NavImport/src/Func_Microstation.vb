@@ -1,6 +1,6 @@
 Option Strict On
 Imports MicroStationDGN
-Imports jaktools.EMath
+Imports GeoLibrary.EMath
 
 Module Func_Microstation
     Public Function MsCross(pt1 As Point3d, angleR As Double, ByRef point1 As Point3d, ByRef point2 As Point3d,

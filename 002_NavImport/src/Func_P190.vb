@@ -1,8 +1,8 @@
 Imports System.Math
 Imports System.Xml.Linq
 
-Imports jaktools.EMath
-Imports jaktools
+Imports GeoLibrary.EMath
+Imports GeoLibrary
 Imports NavImport.Structures
 Imports System.Globalization
 
@@ -851,7 +851,7 @@ Module Func_P190
                                 ' The hemisphere counts as north only when its text starts with
                                 ' "N" in any case; anything else, including an empty value, means
                                 ' south.
-                                Projection = jaktools.Projection.SetUTM(ProjZone, ProjIsNorth)
+                                Projection = ProjectionParam.SetUTM(ProjZone, ProjIsNorth)
                             Case "TMERC"
                                 Dim originNode As XElement = ProjNode.Element("origin")
 
@@ -871,7 +871,7 @@ Module Func_P190
                                 FalseEasting = CDbl(projLine(0))
                                 FalseNorthing = CDbl(projLine(1))
 
-                                Projection = jaktools.Projection.SetTMerc(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
+                                Projection = ProjectionParam.SetTMerc(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
                             Case "MERC"
                                 Dim originNode As XElement = ProjNode.Element("origin")
 
@@ -891,7 +891,7 @@ Module Func_P190
 
                                 ' SetMerc gets only the longitude of the origin, the scale factor
                                 ' and the false coordinates.
-                                Projection = jaktools.Projection.SetMerc(Lng, Az, FalseEasting, FalseNorthing, ProjName)
+                                Projection = ProjectionParam.SetMerc(Lng, Az, FalseEasting, FalseNorthing, ProjName)
                             Case "LCC1"
                                 Dim originNode As XElement = ProjNode.Element("origin")
                                 unitString = originNode.Attribute("unit").Value
@@ -908,7 +908,7 @@ Module Func_P190
                                 FalseEasting = CDbl(projLine(0))
                                 FalseNorthing = CDbl(projLine(1))
 
-                                Projection = jaktools.Projection.SetLambertConical1parallel(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
+                                Projection = ProjectionParam.SetLambertConical1parallel(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
                             Case "LCC2"
                                 Dim originNode As XElement = ProjNode.Element("origin")
                                 unitString = originNode.Attribute("unit").Value
@@ -936,7 +936,7 @@ Module Func_P190
                                 FalseEasting = CDbl(projLine(0))
                                 FalseNorthing = CDbl(projLine(1))
 
-                                Projection = jaktools.Projection.SetLambertConical2parallels(Lat, Lng, FirstParallel, SecondParallel,
+                                Projection = ProjectionParam.SetLambertConical2parallels(Lat, Lng, FirstParallel, SecondParallel,
                                                                                     FalseEasting, FalseNorthing, ProjName)
                         End Select
 

@@ -430,7 +430,7 @@ Public Class ProfileView
                         mainwinp.DrawLine(mainpen, simb1, simb2)
                         mainwinp.DrawLine(mainpen, simb3, simb4)
                     Case "Circle"
-                        mainwinp.DrawEllipse(mainpen, (sp1.X - ((frmMain.navparam.tracksize / xympp) / 2)), (sp1.Y - ((frmMain.navparam.tracksize / xympp) / 2)), (frmMain.navparam.tracksize / xympp), (frmMain.navparam.tracksize / xympp))
+                        mainwinp.DrawEllipse(mainpen, CSng(sp1.X - ((frmMain.navparam.tracksize / xympp) / 2)), CSng(sp1.Y - ((frmMain.navparam.tracksize / xympp) / 2)), CSng(frmMain.navparam.tracksize / xympp), CSng(frmMain.navparam.tracksize / xympp))
                     Case "Depths"
                         mainwinp.TranslateTransform(sp1.X, sp1.Y)
                         mainwinp.RotateTransform(txtrotangle + 90)
@@ -440,7 +440,7 @@ Public Class ProfileView
             End If
 
             ' Display Raw Navigation...
-            If frmMain.IsSmoothed Then
+            If frmMain.filterOK Then
                 ' The raw track is drawn only after smoothing, using the same index pairs as the
                 ' smoothed track and comparing names in navinput.
                 perpnd1.X = (frmMain.navinput(i).X - minX) / xympp
@@ -518,7 +518,7 @@ Public Class ProfileView
                             mainwinp.DrawLine(simbpen, simb1, simb2)
                             mainwinp.DrawLine(simbpen, simb3, simb4)
                         Case "Circle"
-                            mainwinp.DrawEllipse(simbpen, (sp1.X - ((frmMain.navparam.simbsize / xympp) / 2)), (sp1.Y - ((frmMain.navparam.simbsize / xympp) / 2)), (frmMain.navparam.simbsize / xympp), (frmMain.navparam.simbsize / xympp))
+                            mainwinp.DrawEllipse(simbpen, CSng(sp1.X - ((frmMain.navparam.simbsize / xympp) / 2)), CSng(sp1.Y - ((frmMain.navparam.simbsize / xympp) / 2)), CSng(frmMain.navparam.simbsize / xympp), CSng(frmMain.navparam.simbsize / xympp))
                     End Select
                 End If
             End If

@@ -6,7 +6,7 @@
 ''' Module members are promoted to the namespace, so these structures can be named as
 ''' NavImport.linestyle and so on, without the module name.
 ''' </summary>
-Module Structures
+Public Module Structures
 
     ''' <summary>
     ''' Describes a style of line (style, weight, color)
@@ -48,6 +48,38 @@ Module Structures
         ''' at that instant.
         ''' </summary>
         Dim time As Date
+        ''' <summary>
+        ''' Heading, KP (metres), DCC, layback, fish offset and fish height, read by the Coda
+        ''' export. No parser sets them.
+        ''' </summary>
+        Dim Heading As Double
+        Dim KP As Double
+        Dim DCC As Double
+        Dim Layback As Double
+        Dim FishOffset As Double
+        Dim FishHeight As Double
+
+        ''' <summary>
+        ''' The survey line's name under the name the exports and the profile view read: the
+        ''' same value as line, which the parsers set.
+        ''' </summary>
+        Public Property RunlineName As String
+            Get
+                Return line
+            End Get
+            Set(value As String)
+                line = value
+            End Set
+        End Property
+    End Structure
+
+    ''' <summary>
+    ''' A named range of the track: StartIndex to EndIndex, both inclusive.
+    ''' </summary>
+    Public Structure NavRange
+        Dim Name As String
+        Dim StartIndex As Integer
+        Dim EndIndex As Integer
     End Structure
 
     Public Structure parse

@@ -1,4 +1,4 @@
-Imports jaktools
+Imports GeoLibrary
 
 Public Class frmDefineP190Header
     ' File variables

@@ -1,4 +1,4 @@
-Imports jaktools
+Imports GeoLibrary
 Imports System.IO
 
 ''' <summary>

@@ -1,7 +1,7 @@
 Imports netDxf.Entities
 Imports netDxf.Tables
 Imports netDxf
-Imports jaktools
+Imports GeoLibrary
 
 ''' <summary>
 ''' This dialog builds a DXF drawing of navData on background workers and saves it. navparam must be

@@ -5,7 +5,7 @@ Option Infer Off
 Imports System.IO
 
 Imports NavImport.Structures
-Imports jaktools.Formattings
+Imports GeoLibrary.Formattings
 
 ''' <summary>
 ''' This form collects the header definition, the active position, the position code, the vertical

@@ -66,11 +66,11 @@ Public Class frmMain
         Me.Text = "Nav Import  v." + My.Application.Info.Version.ToString
         Me.Icon = My.Resources.MoonStar1
         RefPath = Reflection.Assembly.GetEntryAssembly.Location
-        ' Strips the executable name and its backslash to get the program folder, for example
+        ' Strips the executable name and its separator to get the program folder, for example
         ' "C:\Apps\NavImport.exe" becomes "C:\Apps".
-        Dim i As Integer = InStrRev(RefPath, "\")
+        Dim i As Integer = InStrRev(RefPath, IO.Path.DirectorySeparatorChar)
         RefPath = Strings.Left(RefPath, i - 1)
-        helpfile = RefPath & "\NavImport.chm"
+        helpfile = IO.Path.Combine(RefPath, "NavImport.chm")
 
         '
         'PLOT PREFERENCES AND SMOOTHING DEFAULTS
@@ -78,7 +78,7 @@ Public Class frmMain
         'Parse color table
         parsetbl(arrRGB)
         'Parse defaults 
-        Dim defaultTXT As String = RefPath & "\defaults.navcfg"
+        Dim defaultTXT As String = IO.Path.Combine(RefPath, "defaults.navcfg")
         ' A saved defaults file always wins. The built-in values below are used only when it is
         ' missing, and are written out so the next start reads them from the file.
         If IO.File.Exists(defaultTXT) = True Then
@@ -397,7 +397,7 @@ Public Class frmMain
         frmplot.ColTbl = arrRGB
         frmplot.IsZAvail = IsZAvail
         frmplot.IsTimeAvail = IsTimeAvail
-        frmplot.RefPath = RefPath & "\navcfg\"
+        frmplot.RefPath = IO.Path.Combine(RefPath, "navcfg") & IO.Path.DirectorySeparatorChar
         If frmplot.ShowDialog() = DialogResult.OK Then
             IsPlotSetted = True
             ' Visual response of BTplot
@@ -904,7 +904,7 @@ Public Class frmMain
                             Dim iJulianDay As Integer = CInt(Trim(julianDay))
                             ' The record holds only day of year and hhmmss, so the year comes from
                             ' the value picked in the dialog before parsing.
-                            ConvJulDay(SurveyYear, iJulianDay, hmsTime, navinput(npoints).time)
+                            Func_P190.ConvJulDay(SurveyYear, iJulianDay, hmsTime, navinput(npoints).time)
 
                             'DATARANGE - VERY USEFUL FOR NAVVIEW
                             If npoints = 0 Then

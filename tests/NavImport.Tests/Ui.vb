@@ -1,0 +1,80 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once for all tests, as a user does, and runs test steps on its UI thread,
+''' where its forms, their default instances and their workers' completion events live.
+''' </summary>
+Friend Module Ui
+
+    Private Host As Form
+
+    ''' <summary>
+    ''' Runs NavImport's own Main on a thread of its own: that makes NavImport.exe the entry
+    ''' assembly and shows frmMain's default instance as the main form.
+    ''' </summary>
+    Private Sub Start()
+        Dim exe As String = GetType(frmMain).Assembly.Location
+        Dim t As New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssembly(exe))
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do While Host Is Nothing
+            If sw.Elapsed.TotalSeconds > 60 Then Throw New TimeoutException("NavImport did not start")
+            Thread.Sleep(100)
+            Host = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault(Function(f) f.Visible AndAlso f.IsHandleCreated AndAlso f.InvokeRequired)
+        Loop
+    End Sub
+
+    ''' <summary>Runs f on the UI thread and returns its result.</summary>
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        If Host Is Nothing Then Start()
+        ' Without the test's execution context the step sees the program's own default
+        ' instances (frmMain, frmSmooth ...), not new ones.
+        Using ExecutionContext.SuppressFlow()
+            Return DirectCast(Host.Invoke(f), T)
+        End Using
+    End Function
+
+    Public Sub Run(a As Action)
+        If Host Is Nothing Then Start()
+        Using ExecutionContext.SuppressFlow()
+            Host.Invoke(a)
+        End Using
+    End Sub
+
+    ''' <summary>Starts a on the UI thread without waiting, for actions that open a modal dialog.</summary>
+    Public Sub Post(a As Action)
+        If Host Is Nothing Then Start()
+        Using ExecutionContext.SuppressFlow()
+            Host.BeginInvoke(a)
+        End Using
+    End Sub
+
+    ''' <summary>Waits until cond, evaluated on the UI thread, holds.</summary>
+    Public Sub WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until Run(cond)
+            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("UI condition not met")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Waits for a visible form of type T (a dialog the program opened) and returns it.</summary>
+    Public Function WaitForm(Of T As Form)() As T
+        Dim found As T = Nothing
+        WaitFor(Function()
+                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.IsHandleCreated AndAlso f.InvokeRequired)
+                    Return found IsNot Nothing
+                End Function)
+        Return found
+    End Function
+
+    ''' <summary>The program's main form, frmMain's default instance on the program's UI thread.</summary>
+    Public Function Main() As frmMain
+        Return Run(Function() Global.NavImport.My.MyProject.Forms.frmMain)
+    End Function
+
+End Module
