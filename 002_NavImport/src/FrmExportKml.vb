@@ -152,7 +152,7 @@ Public Class frmExportKml
             TempWgs84 = GeoFunction.EN2LL(ActEllipsoid, ActProjection, TempNavevent)    'Lat & Lon
             TempEcef = GeoFunction.LL2XYZ(ActEllipsoid, TempWgs84)          'X, Y & Z centric coord
             TempEcefConv = GeoFunction.XYZ2XYZ(ActConvParam, TempEcef, True)      'Centric to wgs84
-            Dim TempGeo As Point3D = GeoFunction.XYZ2LL(ActEllipsoid, TempEcefConv) 'Lat Lon
+            Dim TempGeo As Point3D = GeoFunction.XYZ2LL(New Ellipsoid, TempEcefConv) 'Lat Lon
             'End GeoFunction Coordinates
 
             KmlRunLine = New XElement("Folder")
@@ -201,7 +201,7 @@ Public Class frmExportKml
                 TempWgs84 = GeoFunction.EN2LL(ActEllipsoid, ActProjection, TempNavevent)    'Lat & Lon
                 TempEcef = GeoFunction.LL2XYZ(ActEllipsoid, TempWgs84)          'X, Y & Z centric coord
                 TempEcefConv = GeoFunction.XYZ2XYZ(ActConvParam, TempEcef, True)      'Centric to wgs84
-                TempGeo = GeoFunction.XYZ2LL(ActEllipsoid, TempEcefConv) 'Lat Lon
+                TempGeo = GeoFunction.XYZ2LL(New Ellipsoid, TempEcefConv) 'Lat Lon
                 'End GeoFunction Coordinates
 
                 If NavParam.trackenabled Then KmlLineAppendCoord(TempGeo, KmlRunLine.Element("Placemark").Element("LineString"))

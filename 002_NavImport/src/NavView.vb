@@ -43,6 +43,11 @@ Public Class NavView
     End Sub
 
 
+    Private Sub NavView_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+        ' A paint wipes what drawlines drew, so the view is drawn again once it has a scale.
+        If xympp <> 0 Then drawlines()
+    End Sub
+
     Private Sub NavView_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
 
 
@@ -314,10 +319,10 @@ Public Class NavView
         End If
         associatedfont = New Font(frmMain.navparam.labelfont.font, associatedfontsize, FontStyle.Regular, GraphicsUnit.Pixel)
 
-        ' Each step also reads point counter + 1, so the loop stops one short of the end. The last
+        ' Each step also reads point counter + 1, so the loop stops at the last segment. The last
         ' point never gets its own label or symbol, and with fewer than two points nothing but the
         ' background is drawn.
-        For counter As Integer = 0 To frmMain.npoints - 2
+        For counter As Integer = 0 To frmMain.npoints - 1
 
             'Recalc lines
             p3.X = (frmMain.navsmooth(counter).X - minX) / xympp

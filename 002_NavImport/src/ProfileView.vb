@@ -40,6 +40,11 @@ Public Class ProfileView
         TsFitView.PerformClick()
     End Sub
 
+    Private Sub NavView_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+        ' A paint wipes what drawlines drew, so the view is drawn again once it has a scale.
+        If xympp <> 0 Then drawlines()
+    End Sub
+
     Private Sub NavView_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         ' Drawing waits until navigation is parsed and the plot is set. Otherwise the view buttons
         ' are disabled.
@@ -335,10 +340,10 @@ Public Class ProfileView
         Dim perpnd1 As Point
         Dim perpnd2 As Point
 
-        ' The loop stops at npoints - 2 so that i + 1 stays in range. The last point is never
+        ' The loop stops at npoints - 1 so that i + 1 stays in range. The last point is never
         ' labelled or marked, and fewer than two points leave only the cleared background. When
-        ' IsSmoothed is set, navinput must hold at least npoints entries.
-        For i As Integer = 0 To frmMain.npoints - 2
+        ' filterOK is set, navinput must hold at least npoints + 1 entries.
+        For i As Integer = 0 To frmMain.npoints - 1
             ' World to pixel: x = (X - minX) / xympp and y = (maxY - Y) / xympp, because screen Y
             ' grows downward. With minX 246, maxY 1012 and xympp 2, the point (1000, 500) lands at
             ' (377, 256). Assigning to a Point rounds to Integer, and a result outside the Integer

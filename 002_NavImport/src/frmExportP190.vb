@@ -110,16 +110,16 @@ Public Class frmExportP190
         Dim path As String
         Dim SplittedPath() As String
         ReDim SplittedPath(0)
-        ' This splits the first input path on "\" and rebuilds its folder. For example,
-        ' "D:\survey\L01\a.nav" gives path "D:\survey\L01\", filetitle "L01" and filename "a". The
-        ' path needs at least one "\", or index cnt - 1 is negative.
-        SplittedPath = Split(InputFiles(0), "\")
+        ' This splits the first input path on the path separator ("\" on Windows) and rebuilds its
+        ' folder. For example, "D:\survey\L01\a.nav" gives path "D:\survey\L01\", filetitle "L01"
+        ' and filename "a". The path needs at least one separator, or index cnt - 1 is negative.
+        SplittedPath = Split(InputFiles(0), IO.Path.DirectorySeparatorChar)
         Dim cnt As Integer = SplittedPath.Count - 1
         path = SplittedPath(0)
         For i As Integer = 1 To cnt - 1
-            path = path & "\" & SplittedPath(i)
+            path = path & IO.Path.DirectorySeparatorChar & SplittedPath(i)
         Next
-        path += "\"
+        path &= IO.Path.DirectorySeparatorChar
 
 		Dim filetitle As String
         filetitle = SplittedPath(cnt - 1)
@@ -205,14 +205,14 @@ Public Class frmExportP190
 
             Dim SplittedPath() As String
             ReDim SplittedPath(0)
-            SplittedPath = Split(.FileName, "\")
+            SplittedPath = Split(.FileName, IO.Path.DirectorySeparatorChar)
             Dim cnt As Integer = SplittedPath.Count - 1
             path = SplittedPath(0)
             For i As Integer = 1 To cnt - 1
-                path = path & "\" & SplittedPath(i)
+                path = path & IO.Path.DirectorySeparatorChar & SplittedPath(i)
             Next
             ' The chosen file's folder becomes the start folder for both dialogs.
-            OutputFolder = path & "\"
+            OutputFolder = path & IO.Path.DirectorySeparatorChar
 
             LbExpFileName.Text = .FileName
         End With
@@ -339,8 +339,8 @@ Export:
                                      SubNav(i) = NavPoints(i + fr.StartIndex)
                                  Next
                                  ' A separator is added only when the folder text lacks a trailing
-                                 ' "\", as in "D:\out" versus "C:\".
-                                 SubPath = If(Microsoft.VisualBasic.Right(LbExpFolderName.Text, 1) = "\", "", "\")
+                                 ' separator, as in "D:\out" versus "C:\".
+                                 SubPath = If(Microsoft.VisualBasic.Right(LbExpFolderName.Text, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar.ToString)
                                  '---- Extract name of the source file, change its extension into "190"
                                  '---- and add it to the destination path.
                                  tmpStr = fr.Name.Substring(0, fr.Name.LastIndexOf("."c)) + ".190"

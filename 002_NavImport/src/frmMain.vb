@@ -591,7 +591,7 @@ Public Class frmMain
                             'it uses the filename of the input file.
                             Dim x As Integer
                             'USE FILE'S NAME
-                            Dim lne As String = files(n)
+                            Dim lne As String = IO.Path.GetFileName(files(n))
                             ' Cuts everything up to each backslash in turn, leaving the bare file
                             ' name. Its extension is kept with the dot turned into a hyphen, for
                             ' example "C:\nav\L12.csv" becomes "L12-csv".
@@ -728,7 +728,7 @@ Public Class frmMain
 
         Timer1.Stop()
 
-        Lpoints.Text = npoints
+        Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 
@@ -737,6 +737,7 @@ Public Class frmMain
             PB1.Image = My.Resources.statustrue
             BTsmooth.Enabled = True
             BTreset.Enabled = True
+            BTparse.Enabled = True
             'ENABLES NAVVIEW BUTTONS
             NavView.TsZoomIn.Enabled = True
             NavView.TsZoomOut.Enabled = True
@@ -766,6 +767,7 @@ Public Class frmMain
         ExpDGN.navparam = Me.navparam
         ExpDGN.npoints = Me.npoints
         ExpDGN.storeDgn = Me.storeDGN
+        ExpDGN.colortablename = Me.colortablename
         ExpDGN.UserColorTable = Me.arrRGB
         ExpDGN.workspaces8 = Me.workspaces8
         ExpDGN.ShowDialog()
@@ -990,7 +992,7 @@ Public Class frmMain
 
         Timer1.Stop()
 
-        Lpoints.Text = npoints
+        Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 
@@ -1148,7 +1150,7 @@ Public Class frmMain
 
     Private Sub BgwDavEvent_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwDavEvent.RunWorkerCompleted
         Timer1.Stop()
-        Lpoints.Text = npoints
+        Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 

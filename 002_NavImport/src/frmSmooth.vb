@@ -171,10 +171,10 @@ Public Class frmSmooth
         Dim pntUplimX As Double, pntUplimY As Double, pntLolimX As Double, pntLolimY As Double
         Dim lastpoint As Integer = 0
 
-        For k = 0 To navpoints - 1
-            ' A line ends at k when the next record belongs to another line. lastpoint is the
+        For k = 0 To navpoints
+            ' A line ends at k when k is the last record or the next belongs to another line. lastpoint is the
             ' first index of the current line.
-            If raw(k).line <> raw(k + 1).line Then
+            If k = navpoints OrElse raw(k).line <> raw(k + 1).line Then
                 pntEnd = k
                 pntRange = pntEnd - lastpoint
                 ' j starts at 1, so the first record of each line is never changed. Windows stay
@@ -381,8 +381,8 @@ Public Class frmSmooth
         Dim lastpoint As Integer = 0
 
 
-        For k = 0 To navpoints - 1
-            If raw(k).line <> raw(k + 1).line Then
+        For k = 0 To navpoints
+            If k = navpoints OrElse raw(k).line <> raw(k + 1).line Then
                 pntEnd = k
                 pntRange = pntEnd - lastpoint
                 For j = 1 To pntRange
@@ -500,8 +500,8 @@ Public Class frmSmooth
         Next
 
         Dim lastpoint As Integer = 0
-        For j = 0 To navpoints - 1
-            If raw(j).line <> raw(j + 1).line Then
+        For j = 0 To navpoints
+            If j = navpoints OrElse raw(j).line <> raw(j + 1).line Then
                 limit = j
                 start = limit - lastpoint
                 For h = 1 To iteration
@@ -591,8 +591,8 @@ Public Class frmSmooth
         Next
 
         Dim lastpoint As Integer = 0
-        For j = 0 To navpoints - 1
-            If raw(j).line <> raw(j + 1).line Then
+        For j = 0 To navpoints
+            If j = navpoints OrElse raw(j).line <> raw(j + 1).line Then
                 limit = j
                 start = limit - lastpoint
                 For h = 1 To iteration

@@ -66,9 +66,12 @@ Module functions
 
     ''' <summary>
     ''' The Boolean result tells whether the window was visible before the call, not whether the
-    ''' call succeeded.
+    ''' call succeeded. A zero handle, which has no window, makes no user32 call.
     ''' </summary>
-    Declare Function ShowWindow Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal nCmdShow As SHOW_WINDOW) As Boolean
+    Public Function ShowWindow(ByVal hWnd As IntPtr, ByVal nCmdShow As SHOW_WINDOW) As Boolean
+        Return hWnd <> IntPtr.Zero AndAlso User32ShowWindow(hWnd, nCmdShow)
+    End Function
+    Private Declare Function User32ShowWindow Lib "user32.dll" Alias "ShowWindow" (ByVal hWnd As IntPtr, ByVal nCmdShow As SHOW_WINDOW) As Boolean
 
 
     ''' <summary>

@@ -1,21 +1,19 @@
 Public Class StartTests
 
     <Fact>
-    Public Sub MainFormStartsWithOnlyInputAndPlotPreferencesEnabled()
-        Dim f As frmMain = Ui.Main()
-        Ui.Run(Sub()
-                   Assert.StartsWith("Nav Import  v.", f.Text)
-                   Assert.True(f.BTin.Enabled)
-                   Assert.True(f.BTPlotPref.Enabled)
-                   Assert.False(f.BTparse.Enabled)
-                   Assert.False(f.BTsmooth.Enabled)
-                   Assert.False(f.BTreset.Enabled)
-                   Assert.False(f.BTview.Enabled)
-                   Assert.False(f.BtExpDGN.Enabled)
-                   Assert.False(f.BtExportKml.Enabled)
-                   Assert.False(f.IsNavParsed)
-                   Assert.True(IO.File.Exists(f.helpfile) OrElse f.helpfile.EndsWith("NavImport.chm"))
-               End Sub)
+    Public Sub MainWindowOpensWithRedStatusAndOnlyInputAndPlotPreferencesEnabled()
+        Ui.Main()
+        Dim s As Dictionary(Of String, Object) = Ui.StartState
+        Assert.Equal("Nav Import  v." & GetType(frmMain).Assembly.GetName().Version.ToString(), s("Text"))
+        Assert.True(CBool(s("BTin")))
+        Assert.True(CBool(s("BTPlotPref")))
+        For Each name As String In {"BTparse", "BTsmooth", "BTreset", "BTview", "BtExpDGN", "BtExportKml"}
+            Assert.False(CBool(s(name)), name)
+        Next
+        Dim red As Integer = Global.NavImport.My.Resources.statusfalse.GetPixel(8, 8).ToArgb()
+        For Each name As String In {"PB1", "PB2", "PB4"}
+            Assert.Equal(red, s(name))
+        Next
     End Sub
 
 End Class

@@ -10,6 +10,9 @@ Friend Module Ui
 
     Private Host As Form
 
+    ''' <summary>The main form's state as the program's start left it, read before any test step.</summary>
+    Public StartState As Dictionary(Of String, Object)
+
     ''' <summary>
     ''' Runs NavImport's own Main on a thread of its own: that makes NavImport.exe the entry
     ''' assembly and shows frmMain's default instance as the main form.
@@ -26,6 +29,18 @@ Friend Module Ui
             Thread.Sleep(100)
             Host = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault(Function(f) f.Visible AndAlso f.IsHandleCreated AndAlso f.InvokeRequired)
         Loop
+        StartState = Run(Function()
+                             Dim m As frmMain = DirectCast(Host, frmMain)
+                             Dim state As New Dictionary(Of String, Object)
+                             state("Text") = m.Text
+                             For Each c As Control In {m.BTin, m.BTPlotPref, m.BTparse, m.BTsmooth, m.BTreset, m.BTview, m.BtExpDGN, m.BtExportKml}
+                                 state(c.Name) = c.Enabled
+                             Next
+                             For Each pb As PictureBox In {m.PB1, m.PB2, m.PB4}
+                                 state(pb.Name) = DirectCast(pb.Image, Bitmap).GetPixel(8, 8).ToArgb()
+                             Next
+                             Return state
+                         End Function)
     End Sub
 
     ''' <summary>Runs f on the UI thread and returns its result.</summary>
@@ -66,7 +81,7 @@ Friend Module Ui
     Public Function WaitForm(Of T As Form)() As T
         Dim found As T = Nothing
         WaitFor(Function()
-                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.IsHandleCreated AndAlso f.InvokeRequired)
+                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                     Return found IsNot Nothing
                 End Function)
         Return found
@@ -76,5 +91,18 @@ Friend Module Ui
     Public Function Main() As frmMain
         Return Run(Function() Global.NavImport.My.MyProject.Forms.frmMain)
     End Function
+
+    ''' <summary>Answers the message box the program shows next by pressing the given button.</summary>
+    Public Sub AnswerMessageBox(answer As DialogResult)
+        Dim box As Form = Nothing
+        WaitFor(Function()
+                    box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                    Return box IsNot Nothing
+                End Function)
+        Run(Sub()
+                Dim button As Button = box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer.ToString())
+                button.PerformClick()
+            End Sub)
+    End Sub
 
 End Module
