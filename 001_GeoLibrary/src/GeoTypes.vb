@@ -26,7 +26,7 @@ Public Class Ellipsoid
         ID = code
         Me.Name = name
         SemiMayorAxis = semiMajorAxis
-        InvFlattening = invFlattening
+        Me.InvFlattening = invFlattening
     End Sub
 End Class
 

@@ -15,6 +15,7 @@ Public Class ParseTests
                    End If
                    f.TBin.Text = input
                    f.BTparse.Enabled = True
+                   f.Lpoints.Text = "---"
                End Sub)
         Ui.Post(Sub() f.BTparse.PerformClick())
         Dim p As frmParse = Ui.WaitForm(Of frmParse)()
@@ -43,7 +44,7 @@ Public Class ParseTests
             Ui.Post(Sub() p.BTok.PerformClick())
             Ui.AnswerMessageBox(DialogResult.Yes)
         End If
-        Ui.WaitFor(Function() Not p.Visible AndAlso Not f.BGW2.IsBusy AndAlso f.BTparse.Enabled)
+        Ui.WaitFor(Function() Not p.Visible AndAlso Not f.BGW2.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
     End Sub
 
     <Fact>
@@ -96,6 +97,7 @@ Public Class ParseTests
                    f.RB1.Checked = True
                    f.TBin.Text = file
                    f.BTparse.Enabled = True
+                   f.Lpoints.Text = "---"
                End Sub)
         Ui.Post(Sub() f.BTparse.PerformClick())
         Dim d As dlgP190 = Ui.WaitForm(Of dlgP190)()
@@ -104,7 +106,7 @@ Public Class ParseTests
                    d.CbInvertDepth.Checked = True
                    d.OK_Button.PerformClick()
                End Sub)
-        Ui.WaitFor(Function() Not d.Visible AndAlso Not f.BgwUkooa.IsBusy AndAlso f.BTparse.Enabled)
+        Ui.WaitFor(Function() Not d.Visible AndAlso Not f.BgwUkooa.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
         Ui.Run(Sub()
                    Assert.True(f.IsNavParsed)
                    Assert.Equal(7, f.npoints)

@@ -16,4 +16,12 @@ Public Class StartTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub HelpFileIsTheCompiledHelpInTheProgramFolder()
+        Dim f As frmMain = Ui.Main()
+        Dim help As String = Ui.Run(Function() f.helpfile)
+        Assert.Equal(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "NavImport.chm"), help)
+        Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(help), 0, 4))
+    End Sub
+
 End Class

@@ -1,0 +1,123 @@
+''' <summary>Plot preferences, their files and colour tables; smoothing and reset.</summary>
+Public Class PlotAndSmoothTests
+
+    ''' <summary>Sets the plot preferences through their dialog, as a user does, keeping its values.</summary>
+    Friend Shared Sub SetPlotPreferences(Optional change As Action(Of frmplot) = Nothing)
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BTPlotPref.PerformClick())
+        Dim p As frmplot = Ui.WaitForm(Of frmplot)()
+        Ui.Run(Sub()
+                   If change IsNot Nothing Then change(p)
+                   p.BTok.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() Not p.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PlotPreferencesComposeTheTimeLabelFormatAndEnablePreviewAndExports()
+        ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "t.csv"), 2, 10))
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BTPlotPref.PerformClick())
+        Dim p As frmplot = Ui.WaitForm(Of frmplot)()
+        Ui.Post(Sub() p.BTimeFmt.PerformClick())
+        Dim t As frmTimePlotFormat = Ui.WaitForm(Of frmTimePlotFormat)()
+        Ui.Run(Sub()
+                   t.TbFormat.Text = "HH:mm"
+                   Assert.Matches("^\d\d:\d\d$", t.TbSample.Text)
+                   t.BtOK.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() Not t.Visible)
+        Ui.Run(Sub()
+                   p.CBtime.Checked = True
+                   p.BTok.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() Not p.Visible)
+        Ui.Run(Sub()
+                   Assert.Equal("HH:mm", f.navparam.labeltimefmt)
+                   Assert.True(f.navparam.LabelTimeEnabled)
+                   Assert.True(f.IsPlotSetted)
+                   Assert.Equal(Global.NavImport.My.Resources.statustrue.GetPixel(8, 8), DirectCast(f.PB2.Image, Bitmap).GetPixel(8, 8))
+                   Assert.True(f.BTview.Enabled AndAlso f.BtExpDGN.Enabled AndAlso f.BtExportKml.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NavcfgFileLoadsBackTheSavedPreferencesAndColourTable()
+        Dim file As String = Path.Combine(TestData.NewFolder(), "prefs.navcfg")
+        Dim saved As plotstyle = Ui.Main().navparam
+        saved.trackplot = "Circle"
+        saved.tracksize = 2.5
+        saved.labelstep = 7
+        saved.labelfont.align = "Center Top"
+        saved.labeltimefmt = "HHmmss"
+        saved.LabelTimeEnabled = True
+        saved.simbz = True
+        saved.manual = True
+        saved.angle = 45.5
+        Dim colours(255) As Color
+        parsetbl(colours)
+        colours(17) = Color.FromArgb(1, 2, 3)
+        Assert.True(SaveConfX(file, saved, colours))
+
+        Dim loaded As New plotstyle
+        Dim table(255) As Color
+        Assert.True(LoadConfX(file, loaded, table))
+        Assert.Equal(saved, loaded)
+        Assert.Equal(colours.Select(Function(c) c.ToArgb()), table.Select(Function(c) c.ToArgb()))
+    End Sub
+
+    <Fact>
+    Public Sub NavcfgWithAMissingSectionElementFailsToLoad()
+        Dim file As String = Path.Combine(TestData.NewFolder(), "bad.navcfg")
+        IO.File.WriteAllText(file, "<NavCfg><Track Enabled=""True"" UseZ=""False""><Font><Name>Arial</Name></Font></Track></NavCfg>")
+        Dim loaded As New plotstyle
+        Dim table(255) As Color
+        Assert.False(LoadConfX(file, loaded, table))
+        Assert.True(loaded.trackenabled)
+    End Sub
+
+    <Fact>
+    Public Sub ColourTableFileFillsSlot255FirstThenSlotsFrom0()
+        Dim file As String = Path.Combine(TestData.NewFolder(), "colors.tbl")
+        Dim bytes(767) As Byte
+        For i As Integer = 0 To 767
+            bytes(i) = CByte(i \ 3 Mod 256)
+        Next
+        IO.File.WriteAllBytes(file, bytes)
+        Dim table(255) As Color
+        Assert.True(parsetbl(file, table))
+        Assert.Equal(Color.FromArgb(0, 0, 0).ToArgb(), table(255).ToArgb())
+        Assert.Equal(Color.FromArgb(1, 1, 1).ToArgb(), table(0).ToArgb())
+        Assert.Equal(Color.FromArgb(255, 255, 255).ToArgb(), table(254).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub SmoothingReplacesASpikeOnAOneLineTrackAndResetRestoresIt()
+        Dim file As String = Path.Combine(TestData.NewFolder(), "one.csv")
+        TestData.WriteCsv(file, 1, 20)
+        Dim rows As String() = IO.File.ReadAllLines(file)
+        rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
+        IO.File.WriteAllLines(file, rows)
+        ParseTests.ParseCsv(file)
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BTsmooth.PerformClick())
+        Dim s As frmSmooth = Ui.WaitForm(Of frmSmooth)()
+        Ui.Run(Sub()
+                   s.CBxyspike.Checked = True
+                   s.BTapply.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() s.OK_Button.Enabled)
+        Ui.Run(Sub() s.OK_Button.PerformClick())
+        Ui.WaitFor(Function() Not s.Visible)
+        Ui.Run(Sub()
+                   Assert.True(f.filterOK)
+                   Assert.Equal(5761088.213, f.navinput(10).Y, 3)
+                   Assert.True(f.navsmooth(10).Y < 5761088.213 - 1, "spike kept: " & f.navsmooth(10).Y)
+                   Assert.Equal(f.navinput(3).Y, f.navsmooth(3).Y, 3)
+                   f.BTreset.PerformClick()
+                   Assert.False(f.filterOK)
+                   Assert.Equal(5761088.213, f.navsmooth(10).Y, 3)
+               End Sub)
+    End Sub
+
+End Class
