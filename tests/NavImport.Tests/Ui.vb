@@ -105,4 +105,17 @@ Friend Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>Shows the dialog make creates, modally, lets drive work it and waits until it closes.</summary>
+    Public Function ShowDialog(Of T As Form)(make As Func(Of T), drive As Action(Of T)) As T
+        Dim dialog As T = Nothing
+        Post(Sub()
+                 dialog = make()
+                 dialog.ShowDialog()
+             End Sub)
+        WaitFor(Function() dialog IsNot Nothing AndAlso dialog.Visible)
+        Run(Sub() drive(dialog))
+        WaitFor(Function() Not dialog.Visible)
+        Return dialog
+    End Function
+
 End Module
