@@ -5,12 +5,14 @@
 set -e
 reg="${MONO_REGISTRY_PATH:-/etc/mono/registry}/LocalMachine"
 key="$reg/software/wow6432node/bentley/microstation/{navimport-standin}"
-ws=/usr/share/bentley/workspace
-mkdir -p "$key" "$ws/system/seed"
+# CommonApplicationData is /usr/share under Mono; the seed sits where the program asks for it,
+# with the same letter case.
+ws=/usr/share/Bentley/WorkSpace
+mkdir -p "$key" "$ws/System/Seed"
 cat > "$key/values.xml" <<XML
 <values>
 <value name="WorkspacePath" type="string">$ws/</value>
 </values>
 XML
 # Placeholder seed drawing that "Open DGN File" copies to the target .dgn.
-[ -f "$ws/system/seed/seed3d.dgn" ] || : > "$ws/system/seed/seed3d.dgn"
+[ -f "$ws/System/Seed/seed3d.dgn" ] || : > "$ws/System/Seed/seed3d.dgn"
