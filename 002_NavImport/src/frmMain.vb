@@ -57,7 +57,12 @@ Public Class frmMain
     Dim SurveyYear As Integer
 
     Private Sub HelpToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HelpToolStripMenuItem.Click
-        System.Diagnostics.Process.Start(helpfile)
+        ' Mono cannot shell-open a document, so on Linux xdg-open opens it with its viewer.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", Chr(34) & helpfile & Chr(34))
+        Else
+            System.Diagnostics.Process.Start(helpfile)
+        End If
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -17,11 +17,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub HelpFileIsTheCompiledHelpInTheProgramFolder()
+    Public Sub HelpOpensTheCompiledHelpFromTheProgramFolderInItsViewer()
         Dim f As frmMain = Ui.Main()
         Dim help As String = Ui.Run(Function() f.helpfile)
         Assert.Equal(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "NavImport.chm"), help)
         Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(help), 0, 4))
+        Ui.Run(Sub() f.HelpToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() Process.GetProcessesByName("xchm").Length > 0, 30)
+        For Each viewer As Process In Process.GetProcessesByName("xchm")
+            viewer.Kill()
+        Next
     End Sub
 
 End Class
