@@ -13,6 +13,20 @@ Public Class PlotAndSmoothTests
         Ui.WaitFor(Function() Not p.Visible)
     End Sub
 
+    ''' <summary>Despikes XY through "Smooth Parameters" with the dialog's defaults, then OK.</summary>
+    Friend Shared Sub Smooth()
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BTsmooth.PerformClick())
+        Dim s As frmSmooth = Ui.WaitForm(Of frmSmooth)()
+        Ui.Run(Sub()
+                   s.CBxyspike.Checked = True
+                   s.BTapply.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() s.OK_Button.Enabled)
+        Ui.Run(Sub() s.OK_Button.PerformClick())
+        Ui.WaitFor(Function() Not s.Visible)
+    End Sub
+
     <Fact>
     Public Sub PlotPreferencesComposeTheTimeLabelFormatAndEnablePreviewAndExports()
         ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "t.csv"), 2, 10))
@@ -99,16 +113,8 @@ Public Class PlotAndSmoothTests
         rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
         IO.File.WriteAllLines(file, rows)
         ParseTests.ParseCsv(file)
+        Smooth()
         Dim f As frmMain = Ui.Main()
-        Ui.Post(Sub() f.BTsmooth.PerformClick())
-        Dim s As frmSmooth = Ui.WaitForm(Of frmSmooth)()
-        Ui.Run(Sub()
-                   s.CBxyspike.Checked = True
-                   s.BTapply.PerformClick()
-               End Sub)
-        Ui.WaitFor(Function() s.OK_Button.Enabled)
-        Ui.Run(Sub() s.OK_Button.PerformClick())
-        Ui.WaitFor(Function() Not s.Visible)
         Ui.Run(Sub()
                    Assert.True(f.filterOK)
                    Assert.Equal(5761088.213, f.navinput(10).Y, 3)

@@ -4,13 +4,14 @@ Imports System.Globalization
 Public Class PreviewTests
 
     ''' <summary>The colour on screen where the preview draws the world point (x, y).</summary>
-    Private Shared Function ScreenColour(v As NavView, x As Double, y As Double) As Color
+    Friend Shared Function ScreenColour(view As Form, x As Double, y As Double) As Color
         Return Ui.Run(Function()
-                          Dim minX As Double = Double.Parse(v.ToolStripStatusLabel1.Text.Substring(7), CultureInfo.CurrentCulture)
-                          Dim maxX As Double = Double.Parse(v.ToolStripStatusLabel2.Text.Substring(7), CultureInfo.CurrentCulture)
-                          Dim maxY As Double = Double.Parse(v.ToolStripStatusLabel4.Text.Substring(7), CultureInfo.CurrentCulture)
-                          Dim xympp As Double = (maxX - minX) / (2 * (v.ClientRectangle.Width \ 2))
-                          Dim p As Point = v.PointToScreen(New Point(CInt((x - minX) / xympp), CInt(-(y - maxY) / xympp)))
+                          Dim extent = Function(label As String) Double.Parse(DirectCast(view.GetType().GetProperty(label, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(view), ToolStripItem).Text.Substring(7), CultureInfo.CurrentCulture)
+                          Dim minX As Double = extent("ToolStripStatusLabel1")
+                          Dim maxX As Double = extent("ToolStripStatusLabel2")
+                          Dim maxY As Double = extent("ToolStripStatusLabel4")
+                          Dim xympp As Double = (maxX - minX) / (2 * (view.ClientRectangle.Width \ 2))
+                          Dim p As Point = view.PointToScreen(New Point(CInt((x - minX) / xympp), CInt(-(y - maxY) / xympp)))
                           Using bmp As New Bitmap(1, 1)
                               Using g As Graphics = Graphics.FromImage(bmp)
                                   g.CopyFromScreen(p, Point.Empty, New Size(1, 1))

@@ -1,0 +1,99 @@
+Imports System.Globalization
+
+''' <summary>
+''' Screens from another version that the main form does not open: the profile view and the CSV
+''' and Coda exports, opened as their constructors ask, on a track the program parsed.
+''' </summary>
+Public Class ScreensTests
+
+    <Fact>
+    Public Sub ProfileViewShowsTheTrackAndFlipsItsBackground()
+        ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "pv.csv"), 2, 20))
+        PlotAndSmoothTests.SetPlotPreferences(Sub(p)
+                                                  p.CBTplot.Text = "Line"
+                                                  p.NTcolor.Value = 3
+                                              End Sub)
+        Dim v As ProfileView = Ui.Run(Function()
+                                          Dim pv As New ProfileView()
+                                          pv.Show()
+                                          Return pv
+                                      End Function)
+        Ui.WaitFor(Function() v.Visible)
+        Threading.Thread.Sleep(1500)
+        Dim red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
+        Assert.Equal(red, PreviewTests.ScreenColour(v, 500185, 5761138.213).ToArgb())
+        Assert.Equal(Color.Black.ToArgb(), PreviewTests.ScreenColour(v, 500095, 5761088.213).ToArgb())
+        Ui.Run(Sub() v.TsFlipBgFg.PerformClick())
+        Assert.Equal(Color.White.ToArgb(), PreviewTests.ScreenColour(v, 500095, 5761088.213).ToArgb())
+        Ui.Run(Sub() v.TsZoomOut.PerformClick())
+        Assert.Equal(red, PreviewTests.ScreenColour(v, 500005, 5761038.213).ToArgb())
+        Ui.Run(Sub() v.Close())
+    End Sub
+
+    <Fact>
+    Public Sub CsvExportWritesTheChosenRawAndProcessedFieldsForEveryPoint()
+        Dim file As String = Path.Combine(TestData.NewFolder(), "one.csv")
+        TestData.WriteCsv(file, 1, 20)
+        Dim rows As String() = IO.File.ReadAllLines(file)
+        rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
+        IO.File.WriteAllLines(file, rows)
+        ParseTests.ParseCsv(file)
+        PlotAndSmoothTests.Smooth()
+        Dim f As frmMain = Ui.Main()
+        Dim target As String = Path.Combine(TestData.NewFolder(), "out.csv")
+        Dim x As frmExpCsv = Ui.Run(Function()
+                                        Dim form As New frmExpCsv(f.navinput, f.navsmooth, f.filterOK)
+                                        form.Show()
+                                        Assert.Equal(9, form.LstAllFields.Items.Count)
+                                        form.ChkColHeader.Checked = True
+                                        ' Add "Northing (Processed)" and move it up before the raw elevation.
+                                        form.LstAllFields.SelectedIndex = 7
+                                        form.BtAdd.PerformClick()
+                                        form.BtUp.PerformClick()
+                                        form.BgwExpCsv.RunWorkerAsync(New Object() {target, form.LstSelFields.Items.Cast(Of String)().ToArray()})
+                                        Return form
+                                    End Function)
+        Ui.AnswerMessageBox(DialogResult.OK)
+        Ui.Run(Sub() x.Close())
+        Dim lines As String() = IO.File.ReadAllLines(target)
+        Assert.Equal("Date&Time,Event Number,Line Name,Easting (Raw),Northing (Raw),Northing (Processed),Elevation (Raw)", lines(0))
+        Assert.Equal(21, lines.Length)
+        Assert.Equal("2024-03-01 10:00:10,11,L1,500100,5761088.213", String.Join(",", lines(11).Split(","c).Take(5)))
+        Assert.NotEqual("5761088.213", lines(11).Split(","c)(5))
+        Assert.Equal(lines(3).Split(","c)(4), lines(3).Split(","c)(5))
+    End Sub
+
+    <Fact>
+    Public Sub CodaExportWritesOneCnvFilePerInputFile()
+        Dim dir As String = TestData.NewFolder()
+        TestData.WriteCsv(Path.Combine(dir, "L001.csv"), 1, 10)
+        TestData.WriteCsv(Path.Combine(dir, "L002.csv"), 1, 10, 11)
+        ParseTests.ParseCsv(dir, "*.csv")
+        Dim f As frmMain = Ui.Main()
+        Dim outDir As String = TestData.NewFolder()
+        Ui.Run(Sub()
+                   Dim ranges(f.nfiles - 1) As NavRange
+                   For i As Integer = 0 To f.nfiles - 1
+                       ranges(i).Name = Path.GetFileName(f.files(i))
+                       ranges(i).StartIndex = i * 10
+                       ranges(i).EndIndex = i * 10 + 9
+                   Next
+                   Dim form As New frmExpCoda(f.navsmooth, ranges)
+                   form.Show()
+                   ' As "..." leaves it: the folder with a trailing "\".
+                   form.BgwExpCoda.RunWorkerAsync(New Object() {outDir & "\"})
+               End Sub)
+        Ui.AnswerMessageBox(DialogResult.OK)
+        Dim rows As String() = IO.File.ReadAllLines(Path.Combine(outDir, "L002.cnv"))
+        Assert.Equal(11, rows.Length)
+        Assert.StartsWith("DATE_UTC" & vbTab & "FIXNO" & vbTab & "EASTING", rows(0))
+        Dim first As String() = rows(1).Split(CChar(vbTab))
+        Dim seconds As Double = (TestData.Start - New Date(1970, 1, 1)).TotalSeconds
+        Assert.Equal(seconds.ToString("0.000", CultureInfo.CurrentCulture), first(0))
+        Assert.Equal("11", first(1))
+        Assert.Equal(11, first.Length)
+        Assert.Equal("10.000", first(10))
+        Assert.True(IO.File.Exists(Path.Combine(outDir, "L001.cnv")))
+    End Sub
+
+End Class
