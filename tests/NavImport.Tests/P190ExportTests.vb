@@ -93,20 +93,7 @@ Public Class P190ExportTests
         Assert.Equal("520003.24N0030004.72E", records(19).Substring(25, 21))
 
         ' The program's own import reads the file back.
-        Ui.Run(Sub()
-                   f.RB1.Checked = True
-                   f.TBin.Text = target
-                   f.BTparse.Enabled = True
-                   f.Lpoints.Text = "---"
-               End Sub)
-        Ui.Post(Sub() f.BTparse.PerformClick())
-        Dim d As dlgP190 = Ui.WaitForm(Of dlgP190)()
-        Ui.Run(Sub()
-                   d.NumYear.Value = 2024
-                   d.CbInvertDepth.Checked = False
-                   d.OK_Button.PerformClick()
-               End Sub)
-        Ui.WaitFor(Function() Not d.Visible AndAlso Not f.BgwUkooa.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
+        ParseTests.ParseP190(target, False)
         Ui.Run(Sub()
                    Assert.Equal(19, f.npoints)
                    Assert.Equal("L2", f.navinput(19).line)

@@ -47,6 +47,25 @@ Public Class ParseTests
         Ui.WaitFor(Function() Not p.Visible AndAlso Not f.BGW2.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
     End Sub
 
+    ''' <summary>Parses a P1/90 file through "Parse input file" and its dialog (survey year 2024).</summary>
+    Friend Shared Sub ParseP190(file As String, invertDepth As Boolean)
+        Dim f As frmMain = Ui.Main()
+        Ui.Run(Sub()
+                   f.RB1.Checked = True
+                   f.TBin.Text = file
+                   f.BTparse.Enabled = True
+                   f.Lpoints.Text = "---"
+               End Sub)
+        Ui.Post(Sub() f.BTparse.PerformClick())
+        Dim d As dlgP190 = Ui.WaitForm(Of dlgP190)()
+        Ui.Run(Sub()
+                   d.NumYear.Value = 2024
+                   d.CbInvertDepth.Checked = invertDepth
+                   d.OK_Button.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() Not d.Visible AndAlso Not f.BgwUkooa.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
+    End Sub
+
     <Fact>
     Public Sub DelimitedFileParsesWithItsLinesPointsAndTimes()
         Dim file As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "track.csv"), 3, 20)
@@ -92,21 +111,8 @@ Public Class ParseTests
             lines.Add(TestData.P190Record(If(i < 4, "L1", "L2"), 101 + i, 500000 + i * 10, 5761038.2, 12.5, TestData.Start.AddMinutes(i)))
         Next
         IO.File.WriteAllLines(file, lines)
+        ParseP190(file, True)
         Dim f As frmMain = Ui.Main()
-        Ui.Run(Sub()
-                   f.RB1.Checked = True
-                   f.TBin.Text = file
-                   f.BTparse.Enabled = True
-                   f.Lpoints.Text = "---"
-               End Sub)
-        Ui.Post(Sub() f.BTparse.PerformClick())
-        Dim d As dlgP190 = Ui.WaitForm(Of dlgP190)()
-        Ui.Run(Sub()
-                   d.NumYear.Value = 2024
-                   d.CbInvertDepth.Checked = True
-                   d.OK_Button.PerformClick()
-               End Sub)
-        Ui.WaitFor(Function() Not d.Visible AndAlso Not f.BgwUkooa.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
         Ui.Run(Sub()
                    Assert.True(f.IsNavParsed)
                    Assert.Equal(7, f.npoints)

@@ -107,12 +107,7 @@ Public Class PlotAndSmoothTests
 
     <Fact>
     Public Sub SmoothingReplacesASpikeOnAOneLineTrackAndResetRestoresIt()
-        Dim file As String = Path.Combine(TestData.NewFolder(), "one.csv")
-        TestData.WriteCsv(file, 1, 20)
-        Dim rows As String() = IO.File.ReadAllLines(file)
-        rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
-        IO.File.WriteAllLines(file, rows)
-        ParseTests.ParseCsv(file)
+        TestData.ParseSpikedLine()
         Smooth()
         Dim f As frmMain = Ui.Main()
         Ui.Run(Sub()

@@ -32,12 +32,7 @@ Public Class ScreensTests
 
     <Fact>
     Public Sub CsvExportWritesTheChosenRawAndProcessedFieldsForEveryPoint()
-        Dim file As String = Path.Combine(TestData.NewFolder(), "one.csv")
-        TestData.WriteCsv(file, 1, 20)
-        Dim rows As String() = IO.File.ReadAllLines(file)
-        rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
-        IO.File.WriteAllLines(file, rows)
-        ParseTests.ParseCsv(file)
+        TestData.ParseSpikedLine()
         PlotAndSmoothTests.Smooth()
         Dim f As frmMain = Ui.Main()
         Dim target As String = Path.Combine(TestData.NewFolder(), "out.csv")

@@ -29,6 +29,15 @@ Friend Module TestData
         Return file
     End Function
 
+    ''' <summary>One line of 20 points with a 50 m spike northwards at point 10, parsed by the program.</summary>
+    Public Sub ParseSpikedLine()
+        Dim file As String = WriteCsv(Path.Combine(NewFolder(), "one.csv"), 1, 20)
+        Dim rows As String() = IO.File.ReadAllLines(file)
+        rows(10) = rows(10).Replace(",5761038.213,", ",5761088.213,")
+        IO.File.WriteAllLines(file, rows)
+        ParseTests.ParseCsv(file)
+    End Sub
+
     ''' <summary>A UKOOA P1/90 record of 80 columns.</summary>
     Public Function P190Record(name As String, fix As Integer, e As Double, n As Double, depth As Double, time As Date) As String
         Return "S" & name.PadRight(12) & "   " & "1  " & fix.ToString().PadLeft(6) & "520000.00N" & "0030000.00E" &
