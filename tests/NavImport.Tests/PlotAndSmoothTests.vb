@@ -1,12 +1,14 @@
 ''' <summary>Plot preferences, their files and colour tables; smoothing and reset.</summary>
 Public Class PlotAndSmoothTests
 
-    ''' <summary>Sets the plot preferences through their dialog, as a user does, keeping its values.</summary>
+    ''' <summary>Sets the plot preferences through their dialog, as a user does, from the values it shows.</summary>
     Friend Shared Sub SetPlotPreferences(Optional change As Action(Of frmplot) = Nothing)
         Dim f As frmMain = Ui.Main()
         Ui.Post(Sub() f.BTPlotPref.PerformClick())
         Dim p As frmplot = Ui.WaitForm(Of frmplot)()
         Ui.Run(Sub()
+                   ' Fix numbers as labels unless a test asks for times.
+                   p.CBtime.Checked = False
                    If change IsNot Nothing Then change(p)
                    p.BTok.PerformClick()
                End Sub)
