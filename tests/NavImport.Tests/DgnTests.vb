@@ -15,6 +15,7 @@ Public Class DgnTests
                                                   p.CBLenable.Checked = True
                                                   p.NLstep.Value = 5
                                                   p.CBSenable.Checked = True
+                                                  p.CBSplot.Text = "Cross"
                                                   p.NSstep.Value = 4
                                               End Sub)
         Dim f As frmMain = Ui.Main()
