@@ -8,8 +8,7 @@ Public Class GeoFunction
     ''' <summary>Grid easting/northing to longitude/latitude for the projection's method; Z is passed on.</summary>
     Public Shared Function EN2LL(ell As Ellipsoid, prj As ProjectionParam, pt As Point3D) As Point3D
         Dim a As Double = ell.SemiMayorAxis
-        Dim f As Double = 1 / ell.InvFlattening
-        Dim e2 As Double = f * (2 - f)
+        Dim e2 As Double = Eccentricity2(ell)
         Dim e As Double = Math.Sqrt(e2)
         Dim x As Double = pt.X - prj.FalseEasting
         Dim y As Double = pt.Y - prj.FalseNorthing
@@ -75,8 +74,7 @@ Public Class GeoFunction
     ''' <summary>Geographic (longitude X, latitude Y, height Z) to geocentric X, Y, Z.</summary>
     Public Shared Function LL2XYZ(ell As Ellipsoid, pt As Point3D) As Point3D
         Dim a As Double = ell.SemiMayorAxis
-        Dim f As Double = 1 / ell.InvFlattening
-        Dim e2 As Double = f * (2 - f)
+        Dim e2 As Double = Eccentricity2(ell)
         Dim nu As Double = a / Math.Sqrt(1 - e2 * Math.Sin(pt.Y) ^ 2)
         Dim result As Point3D
         result.X = (nu + pt.Z) * Math.Cos(pt.Y) * Math.Cos(pt.X)
@@ -88,8 +86,7 @@ Public Class GeoFunction
     ''' <summary>Geocentric X, Y, Z to geographic (longitude X, latitude Y, height Z).</summary>
     Public Shared Function XYZ2LL(ell As Ellipsoid, pt As Point3D) As Point3D
         Dim a As Double = ell.SemiMayorAxis
-        Dim f As Double = 1 / ell.InvFlattening
-        Dim e2 As Double = f * (2 - f)
+        Dim e2 As Double = Eccentricity2(ell)
         Dim p As Double = Math.Sqrt(pt.X ^ 2 + pt.Y ^ 2)
         Dim lat As Double = Math.Atan2(pt.Z, p * (1 - e2))
         Dim nu As Double
@@ -142,6 +139,12 @@ Public Class GeoFunction
         result.Y = m * (-rz * x + y + rx * z) + yp + sg * conv.DeltaY
         result.Z = m * (ry * x - rx * y + z) + zp + sg * conv.DeltaZ
         Return result
+    End Function
+
+    ''' <summary>First eccentricity squared, from the inverse flattening.</summary>
+    Private Shared Function Eccentricity2(ell As Ellipsoid) As Double
+        Dim f As Double = 1 / ell.InvFlattening
+        Return f * (2 - f)
     End Function
 
     Private Shared Function MeridianArc(a As Double, e2 As Double, phi As Double) As Double

@@ -46,6 +46,7 @@ Public Class frmExportKml
         Dim KmlTrackColor As String = WebColor(NavParam.trackstyle.color, UserColorTable)
 
         Dim OutKmlDoc As System.Xml.Linq.XDocument
+        Dim Wgs84 As New Ellipsoid
 
         Dim LinePrevName As String
 
@@ -152,7 +153,7 @@ Public Class frmExportKml
             TempWgs84 = GeoFunction.EN2LL(ActEllipsoid, ActProjection, TempNavevent)    'Lat & Lon
             TempEcef = GeoFunction.LL2XYZ(ActEllipsoid, TempWgs84)          'X, Y & Z centric coord
             TempEcefConv = GeoFunction.XYZ2XYZ(ActConvParam, TempEcef, True)      'Centric to wgs84
-            Dim TempGeo As Point3D = GeoFunction.XYZ2LL(New Ellipsoid, TempEcefConv) 'Lat Lon
+            Dim TempGeo As Point3D = GeoFunction.XYZ2LL(Wgs84, TempEcefConv) 'Lat Lon
             'End GeoFunction Coordinates
 
             KmlRunLine = New XElement("Folder")
@@ -201,7 +202,7 @@ Public Class frmExportKml
                 TempWgs84 = GeoFunction.EN2LL(ActEllipsoid, ActProjection, TempNavevent)    'Lat & Lon
                 TempEcef = GeoFunction.LL2XYZ(ActEllipsoid, TempWgs84)          'X, Y & Z centric coord
                 TempEcefConv = GeoFunction.XYZ2XYZ(ActConvParam, TempEcef, True)      'Centric to wgs84
-                TempGeo = GeoFunction.XYZ2LL(New Ellipsoid, TempEcefConv) 'Lat Lon
+                TempGeo = GeoFunction.XYZ2LL(Wgs84, TempEcefConv) 'Lat Lon
                 'End GeoFunction Coordinates
 
                 If NavParam.trackenabled Then KmlLineAppendCoord(TempGeo, KmlRunLine.Element("Placemark").Element("LineString"))

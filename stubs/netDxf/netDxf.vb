@@ -128,7 +128,8 @@ Public Class DxfDocument
         Next
         body.Pair(0, "ENDTAB")
         body.TableStart("BLOCK_RECORD", blockTable, 2)
-        For Each br In {({"*Model_Space", msRecord}), ({"*Paper_Space", psRecord})}
+        Dim spaces As String()() = {({"*Model_Space", msRecord}), ({"*Paper_Space", psRecord})}
+        For Each br In spaces
             body.Pair(0, "BLOCK_RECORD") : body.Pair(5, br(1)) : body.Pair(330, blockTable)
             body.Pair(100, "AcDbSymbolTableRecord") : body.Pair(100, "AcDbBlockTableRecord") : body.Pair(2, br(0))
         Next
@@ -137,7 +138,7 @@ Public Class DxfDocument
 
         ' Blocks
         body.Pair(0, "SECTION") : body.Pair(2, "BLOCKS")
-        For Each br In {({"*Model_Space", msRecord}), ({"*Paper_Space", psRecord})}
+        For Each br In spaces
             body.Pair(0, "BLOCK") : body.Pair(5, nextHandle()) : body.Pair(330, br(1))
             body.Pair(100, "AcDbEntity") : body.Pair(8, "0") : body.Pair(100, "AcDbBlockBegin")
             body.Pair(2, br(0)) : body.Pair(70, 0) : body.Point(10, 0, 0, 0) : body.Pair(3, br(0)) : body.Pair(1, "")
