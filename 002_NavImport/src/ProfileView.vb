@@ -432,6 +432,7 @@ Public Class ProfileView
                             mainwinp.DrawLine(mainpen, sp1, sp2)
                         End If
                     Case "Cross"
+                        crosscalc(sp1, txtrotangle * Math.PI / 180, xympp, simb1, simb2, simb3, simb4, frmMain.navparam.tracksize)
                         mainwinp.DrawLine(mainpen, simb1, simb2)
                         mainwinp.DrawLine(mainpen, simb3, simb4)
                     Case "Circle"
@@ -520,6 +521,7 @@ Public Class ProfileView
 
                     Select Case frmMain.navparam.simbplot
                         Case "Cross"
+                            crosscalc(sp1, txtrotangle * Math.PI / 180, xympp, simb1, simb2, simb3, simb4, frmMain.navparam.simbsize)
                             mainwinp.DrawLine(simbpen, simb1, simb2)
                             mainwinp.DrawLine(simbpen, simb3, simb4)
                         Case "Circle"

@@ -48,6 +48,7 @@ Public Class frmExportP190
 	Private PosSelItem As String
     Private PosCode As String
     Private PosDescr As String
+    Private ExpLinePrfx As String
     ''' <summary>
     ''' Ranges of the exported events read from a single input file.
     ''' </summary>
@@ -288,8 +289,9 @@ Public Class frmExportP190
         Dim Maxlen As Integer, MaxChar As String, CheckFlag As Boolean
         MaxChar = Nothing
         CheckFlag = False
+        ExpLinePrfx = HdrDef.LinePrfx
         Maxlen = Len(NavPoints(0).RunlineName)
-        For i As Integer = 0 To 0
+        For i As Integer = 0 To NavPoints.Count - 1
             If Maxlen < Len(NavPoints(i).RunlineName) Then Maxlen = Len(NavPoints(i).RunlineName)
         Next
 
@@ -301,7 +303,7 @@ Public Class frmExportP190
         ' raised when a compared name does not start with the current prefix.
         For i As Integer = 0 To Maxlen - 12
             MaxChar = Microsoft.VisualBasic.Left(NavPoints(0).RunlineName, i + 1)
-            For j As Integer = 0 To 0
+            For j As Integer = 0 To NavPoints.Count - 1
                 If MaxChar <> Microsoft.VisualBasic.Left(NavPoints(j).RunlineName, i + 1) Then
                     CheckFlag = True
                     Exit For
@@ -315,9 +317,9 @@ Public Class frmExportP190
                             + vbNewLine + "Please check the line names and try again later.")
             Exit Sub
         Else
-            ' The prefix is appended to the line prefix already held in the header definition, and
-            ' its length becomes the number of characters cut from every event's name.
-            HdrDef.LinePrfx += MaxChar
+            ' This export's H0203 is the header definition's line prefix followed by this prefix,
+            ' and its length becomes the number of characters cut from every event's name.
+            ExpLinePrfx += MaxChar
             LineLeftCut = Len(MaxChar)
         End If
 
@@ -418,7 +420,7 @@ Export:
             srwr.WriteLine("H0202 TAPE VERSION              " & Format(.TapeVrs, "").PadRight(48))
 
             '---- H0203:
-            srwr.WriteLine("H0203 LINE PREFIX               " & Format(.LinePrfx, "").PadRight(48))
+            srwr.WriteLine("H0203 LINE PREFIX               " & Format(ExpLinePrfx, "").PadRight(48))
 
             '---- H0300 - H0600:
             srwr.WriteLine("H0300 CLIENT                    " & Format(.DetClt, "").PadRight(48))

@@ -43,10 +43,8 @@ Public Class P190ExportTests
         Assert.Equal("PV", back.SrvPrctSft.DatumName)
     End Sub
 
-    <Fact>
-    Public Sub ExportWritesP190RecordsThatTheImportReadsBack()
-        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "survey.csv"), 2, 10)
-        ParseTests.ParseCsv(csv)
+    ''' <summary>Opens the export screen on the track parsed from one file, and its header definition.</summary>
+    Private Shared Function OpenExport(ByRef h As frmDefineP190Header) As frmExportP190
         Dim f As frmMain = Ui.Main()
         Dim x As frmExportP190 = Ui.Run(Function()
                                             Dim ranges(0) As NavRange
@@ -54,11 +52,28 @@ Public Class P190ExportTests
                                             ranges(0).EndIndex = f.npoints
                                             Dim form As New frmExportP190(f.navsmooth, {f.files(0)}, ranges, ranges)
                                             form.Show()
-                                            Assert.Equal(Path.ChangeExtension(csv, ".190"), form.LbExpFileName.Text)
                                             Return form
                                         End Function)
         Ui.Post(Sub() x.BtDefineHead.PerformClick())
-        Dim h As frmDefineP190Header = Ui.WaitForm(Of frmDefineP190Header)()
+        h = Ui.WaitForm(Of frmDefineP190Header)()
+        Return x
+    End Function
+
+    ''' <summary>Presses Export for the given file and answers the message the program shows.</summary>
+    Private Shared Sub Export(x As frmExportP190, target As String)
+        Ui.Run(Sub() x.LbExpFileName.Text = target)
+        Ui.Post(Sub() x.BtExport.PerformClick())
+        Ui.AnswerMessageBox(DialogResult.OK)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesP190RecordsThatTheImportReadsBack()
+        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "survey.csv"), 2, 10)
+        ParseTests.ParseCsv(csv)
+        Dim f As frmMain = Ui.Main()
+        Dim h As frmDefineP190Header = Nothing
+        Dim x As frmExportP190 = OpenExport(h)
+        Assert.Equal(Path.ChangeExtension(csv, ".190"), Ui.Run(Function() x.LbExpFileName.Text))
         Ui.Post(Sub() h.BtVslRen.PerformClick())
         Dim name As dlgVessels = Ui.WaitForm(Of dlgVessels)()
         Ui.Run(Sub()
@@ -77,9 +92,7 @@ Public Class P190ExportTests
         Ui.Run(Sub() h.BtOK.PerformClick())
         Ui.WaitFor(Function() Not h.Visible)
         Dim target As String = Path.Combine(TestData.NewFolder(), "export.p190")
-        Ui.Run(Sub() x.LbExpFileName.Text = target)
-        Ui.Post(Sub() x.BtExport.PerformClick())
-        Ui.AnswerMessageBox(DialogResult.OK)
+        Export(x, target)
         Ui.Run(Sub() x.Close())
 
         Dim lines As String() = IO.File.ReadAllLines(target)
@@ -103,6 +116,46 @@ Public Class P190ExportTests
                    Assert.Equal(20, f.navinput(19).fix)
                    Assert.Equal(TestData.Start.AddSeconds(19), f.navinput(19).time)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LongLineNamesMoveTheirSharedPrefixToH0203OrAreRefused()
+        Dim csv As String = Path.Combine(TestData.NewFolder(), "long.csv")
+        Dim f As frmMain = Ui.Main()
+        Dim h As frmDefineP190Header = Nothing
+        Dim x As frmExportP190 = Nothing
+        Dim open = Sub(name1 As String, name2 As String)
+                       TestData.WriteCsv(csv, 2, 5)
+                       IO.File.WriteAllText(csv, IO.File.ReadAllText(csv).Replace("L1,", name1 & ",").Replace("L2,", name2 & ","))
+                       ParseTests.ParseCsv(csv)
+                       x = OpenExport(h)
+                       Ui.Run(Sub() h.BtOK.PerformClick())
+                       Ui.WaitFor(Function() Not h.Visible)
+                   End Sub
+
+        ' 16 characters: the 5 that both names share go to H0203, the other 11 to the S records,
+        ' and a second Export writes the same file.
+        open("NORTHSEA25-L0001", "NORTHSEA25-L0002")
+        Dim target As String = Path.Combine(TestData.NewFolder(), "prefix.p190")
+        Export(x, target)
+        Dim first As String() = IO.File.ReadAllLines(target)
+        Export(x, target)
+        Ui.Run(Sub() x.Close())
+        Assert.Equal(first, IO.File.ReadAllLines(target))
+        Assert.Contains("H0203 LINE PREFIX               NORTH" & Space(43), first)
+        Assert.Equal("SEA25-L0002 ", first.Last().Substring(1, 12))
+        ParseTests.ParseP190(target, False)
+        Ui.Run(Sub()
+                   Assert.Equal("NORTHSEA25-L0001", f.navinput(0).line)
+                   Assert.Equal("NORTHSEA25-L0002", f.navinput(9).line)
+               End Sub)
+
+        ' Names that share no prefix are refused with a message and no file.
+        open("PROJ25-LINE-0001", "XYZ99-LINE-0002")
+        target = Path.Combine(TestData.NewFolder(), "refused.p190")
+        Export(x, target)
+        Ui.Run(Sub() x.Close())
+        Assert.False(IO.File.Exists(target))
     End Sub
 
 End Class

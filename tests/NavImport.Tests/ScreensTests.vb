@@ -12,6 +12,7 @@ Public Class ScreensTests
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBTplot.Text = "Line"
                                                   p.NTcolor.Value = 3
+                                                  p.NScolor.Value = 4
                                               End Sub)
         Dim v As ProfileView = Ui.Run(Function()
                                           Dim pv As New ProfileView()
@@ -23,6 +24,8 @@ Public Class ScreensTests
         Dim red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
         Assert.Equal(red, PreviewTests.ScreenColour(v, 500185, 5761138.213).ToArgb())
         Assert.Equal(Color.Black.ToArgb(), PreviewTests.ScreenColour(v, 500095, 5761088.213).ToArgb())
+        ' The symbol cross at fix 14 (every second fix, 5 m, turned 45 degrees): an arm 1 m east and 1 m south.
+        Assert.Equal(Ui.Main().arrRGB(4).ToArgb(), PreviewTests.ScreenColour(v, 500131, 5761037.213).ToArgb())
         Ui.Run(Sub() v.TsFlipBgFg.PerformClick())
         Assert.Equal(Color.White.ToArgb(), PreviewTests.ScreenColour(v, 500095, 5761088.213).ToArgb())
         Ui.Run(Sub() v.TsZoomOut.PerformClick())
