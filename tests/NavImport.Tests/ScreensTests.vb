@@ -12,6 +12,10 @@ Public Class ScreensTests
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBTplot.Text = "Line"
                                                   p.NTcolor.Value = 3
+                                                  p.CBSenable.Checked = True
+                                                  p.CBSplot.Text = "Cross"
+                                                  p.NSstep.Value = 2
+                                                  p.TBSsize.Text = "5"
                                                   p.NScolor.Value = 4
                                               End Sub)
         Dim v As ProfileView = Ui.Run(Function()
