@@ -664,7 +664,7 @@ Public Class frmMain
 
 
                         'NUMBER OF TRACKING LINES
-                        If npoints > 2 Then
+                        If npoints > 0 Then
                             If navinput(npoints).line <> navinput(npoints - 1).line Then
                                 ntrack += 1
                                 ' The progress value is unused. The ProgressChanged handler reads
@@ -936,7 +936,7 @@ Public Class frmMain
                             End If
 
                             'NUMBER OF TRACKING LINES
-                            If npoints > 2 Then
+                            If npoints > 0 Then
                                 If navinput(npoints).line <> navinput(npoints - 1).line Then
                                     ntrack += 1
                                     BgwUkooa.ReportProgress(ntrack)

@@ -86,6 +86,10 @@ Public Class ParseTests
                    Assert.Equal(TestData.Start.AddSeconds(59), f.navinput(59).time)
                    Assert.Equal(f.navinput(59).line, f.navsmooth(59).RunlineName)
                End Sub)
+        ' A first line of 2 records followed by one of 5.
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(TestData.WriteCsv(file, 2, 5)).Skip(3))
+        ParseCsv(file)
+        Ui.Run(Sub() Assert.Equal("2", f.Ltrack.Text))
     End Sub
 
     <Fact>
@@ -108,7 +112,7 @@ Public Class ParseTests
         Dim file As String = Path.Combine(TestData.NewFolder(), "survey.p190")
         Dim lines As New List(Of String) From {"H0203 LINE PREFIX               W24"}
         For i As Integer = 0 To 7
-            lines.Add(TestData.P190Record(If(i < 4, "L1", "L2"), 101 + i, 500000 + i * 10, 5761038.2, 12.5, TestData.Start.AddMinutes(i)))
+            lines.Add(TestData.P190Record(If(i < 2, "L1", "L2"), 101 + i, 500000 + i * 10, 5761038.2, 12.5, TestData.Start.AddMinutes(i)))
         Next
         IO.File.WriteAllLines(file, lines)
         ParseP190(file, True)
