@@ -41,8 +41,9 @@ Public Module CrsFiles
                 ' may carry decimals. For example, "12.7" as degrees counts as 13.
                 txtDMS = Format(CInt(txtDeg), "00") + ":" + Format(CInt(txtMin), "00") + ":" + Format(CDbl(txtSec), "00.0000")
                 ' Worked example: "12:30:36" gives 12 + 30/60 + 36/3600 = 12.51° before
-                ' DegRad, and returns "12:30:36.0000".
-                Angle = DegRad(CInt(txtDeg) + CInt(txtMin) / 60 + CDbl(txtSec) / 3600)
+                ' DegRad, and returns "12:30:36.0000". Minutes and seconds take the sign of
+                ' the degrees, so "-12:30:36" gives -12.51°.
+                Angle = DegRad(CInt(txtDeg) + If(Trim(txtDeg).StartsWith("-"), -1, 1) * (CInt(txtMin) / 60 + CDbl(txtSec) / 3600))
 
                 Return txtDMS
 
@@ -56,7 +57,7 @@ Public Module CrsFiles
                 End If
 
                 txtDMS = Format(CInt(txtDeg), "00") + ":" + Format(CDbl(txtMin), "00.0000")
-                Angle = DegRad(CInt(txtDeg) + CDbl(txtMin) / 60)
+                Angle = DegRad(CInt(txtDeg) + If(Trim(txtDeg).StartsWith("-"), -1, 1) * CDbl(txtMin) / 60)
 
                 Return txtDMS
 
@@ -95,7 +96,7 @@ Public Module CrsFiles
                     txtDMS = Format(CInt(txtDeg), "00") + "°" + Format(CInt(txtMin), "00") + "'" + Format(CDbl(txtSec), "00.0000") + Chr(34)
                 End If
 
-                Angle = DegRad(CInt(txtDeg) + CInt(txtMin) / 60 + CDbl(txtSec) / 3600)
+                Angle = DegRad(CInt(txtDeg) + If(Trim(txtDeg).StartsWith("-"), -1, 1) * (CInt(txtMin) / 60 + CDbl(txtSec) / 3600))
 
                 Return txtDMS
 
@@ -116,7 +117,7 @@ Public Module CrsFiles
                     txtDMS = Format(txtDeg, "00") + "°" + Format(CDbl(txtMin), "0.000000") + "'"
                 End If
 
-                Angle = DegRad(CInt(txtDeg) + CDbl(txtMin) / 60)
+                Angle = DegRad(CInt(txtDeg) + If(Trim(txtDeg).StartsWith("-"), -1, 1) * CDbl(txtMin) / 60)
 
                 Return txtDMS
 
@@ -217,8 +218,9 @@ Public Module CrsFiles
                 End If
 
                 ' FormatNumber with a leading digit would give "5.25" for 5.25 s. The extra
-                ' "0" keeps seconds at two integer digits, giving "05.25".
-                If s < 10 Then
+                ' "0" keeps seconds at two integer digits, giving "05.25", unless they round
+                ' up to 10.
+                If Math.Round(s, angleDec) < 10 Then
                     Return Format(d, "00") + ":" + _
                                   Format(m, "00") + ":0" + _
                                   FormatNumber(s, angleDec, TriState.True, TriState.False, TriState.False) + suffix
@@ -240,7 +242,7 @@ Public Module CrsFiles
 
                 ' The extra "0" keeps minutes at two integer digits, because FormatNumber
                 ' writes only one digit below 10.
-                If m < 10 Then
+                If Math.Round(m, angleDec) < 10 Then
                     Return Format(d, "00") + ":0" + FormatNumber(m, angleDec, TriState.True, TriState.False, TriState.False) + suffix
                 Else
                     Return Format(d, "00") + ":" + FormatNumber(m, angleDec, TriState.True, TriState.False, TriState.False) + suffix
@@ -263,7 +265,7 @@ Public Module CrsFiles
                     End If
                 End If
 
-                If s < 10 Then
+                If Math.Round(s, angleDec) < 10 Then
                     Return Format(d, "00") + "°" + _
                                   Format(m, "00") + "'0" + _
                                   FormatNumber(s, angleDec, TriState.True, TriState.False, TriState.False) + Chr(34) + suffix
@@ -283,7 +285,7 @@ Public Module CrsFiles
                     d = d + 1
                 End If
 
-                If m < 10 Then
+                If Math.Round(m, angleDec) < 10 Then
                     Return Format(d, "00") + "°0" + FormatNumber(m, angleDec, TriState.True, TriState.False, TriState.False) + "'" + suffix
                 Else
                     Return Format(d, "00") + "°" + FormatNumber(m, angleDec, TriState.True, TriState.False, TriState.False) + "'" + suffix
@@ -627,8 +629,8 @@ Public Module CrsFiles
                                 ' The pair is split at the first comma. Without a comma, Left
                                 ' gets a negative length and throws, which returns False.
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjLato = Left(prjValue, comma - 1)
-                                prjLongo = Mid(prjValue, comma + 1)
+                                prjLato = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjLongo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 ' A unit starting with D means degrees, which are converted
                                 ' with DegRad. Any other unit is taken as radians already.
@@ -640,8 +642,8 @@ Public Module CrsFiles
                                 prjScal = xElem.Element("scalefactor").Value
                                 prjValue = xElem.Element("falsecoords").Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjFaEa = Left(prjValue, comma - 1)
-                                prjFaNo = Mid(prjValue, comma + 1)
+                                prjFaEa = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjFaNo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 Projection = GeoLibrary.ProjectionParam.SetTMerc(prjLongo, prjLato, prjScal, prjFaEa, prjFaNo)
                             Case "MERC"
@@ -650,8 +652,8 @@ Public Module CrsFiles
                                 strValue = xOrigin.Attribute("unit").Value
                                 prjValue = xOrigin.Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjLato = Left(prjValue, comma - 1)
-                                prjLongo = Mid(prjValue, comma + 1)
+                                prjLato = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjLongo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 If UCase(Left(strValue, 1)) = "D" Then
                                     'value is in decimal degrees
@@ -661,8 +663,8 @@ Public Module CrsFiles
                                 prjScal = xElem.Element("scalefactor").Value
                                 prjValue = xElem.Element("falsecoords").Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjFaEa = Left(prjValue, comma - 1)
-                                prjFaNo = Mid(prjValue, comma + 1)
+                                prjFaEa = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjFaNo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 Projection = GeoLibrary.ProjectionParam.SetMerc(prjLato, prjScal, prjFaEa, prjFaNo)
                             Case "LCC1"
@@ -671,8 +673,8 @@ Public Module CrsFiles
                                 strValue = xOrigin.Attribute("unit").Value
                                 prjValue = xOrigin.Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjLato = Left(prjValue, comma - 1)
-                                prjLongo = Mid(prjValue, comma + 1)
+                                prjLato = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjLongo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 If UCase(Left(strValue, 1)) = "D" Then
                                     'value is in decimal degrees
@@ -682,8 +684,8 @@ Public Module CrsFiles
                                 prjScal = xElem.Element("scalefactor").Value
                                 prjValue = xElem.Element("falsecoords").Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjFaEa = Left(prjValue, comma - 1)
-                                prjFaNo = Mid(prjValue, comma + 1)
+                                prjFaEa = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjFaNo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 Projection = GeoLibrary.ProjectionParam.SetLambertConical1parallel(prjLongo, prjLato, prjScal, prjFaEa, prjFaNo)
                             Case "LCC2"
@@ -692,8 +694,8 @@ Public Module CrsFiles
                                 strValue = xOrigin.Attribute("unit").Value
                                 prjValue = xOrigin.Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjLato = Left(prjValue, comma - 1)
-                                prjLongo = Mid(prjValue, comma + 1)
+                                prjLato = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjLongo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 If UCase(Left(strValue, 1)) = "D" Then
                                     'value is in decimal degrees
@@ -706,8 +708,8 @@ Public Module CrsFiles
                                 strValue = xOrigin.Attribute("unit").Value
                                 prjValue = xOrigin.Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjFPar = Left(prjValue, comma - 1)
-                                prjSPar = Mid(prjValue, comma + 1)
+                                prjFPar = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjSPar = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 If UCase(Left(strValue, 1)) = "D" Then
                                     'value is in decimal degrees
@@ -717,8 +719,8 @@ Public Module CrsFiles
 
                                 prjValue = xElem.Element("falsecoords").Value
                                 comma = InStr(prjValue, ",", CompareMethod.Text)
-                                prjFaEa = Left(prjValue, comma - 1)
-                                prjFaNo = Mid(prjValue, comma + 1)
+                                prjFaEa = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                                prjFaNo = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                                 Projection = GeoLibrary.ProjectionParam.SetLambertConical2parallels(prjLongo, prjLato, prjFPar, prjSPar, prjFaEa, prjFaNo)
                         End Select
@@ -741,11 +743,11 @@ Public Module CrsFiles
                         Case "G"
                             prjValue = xElem.Element("shift").Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDx = Left(prjValue, comma - 1)
+                            convDx = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDy = Left(prjValue, comma - 1)
-                            convDz = Mid(prjValue, comma + 1)
+                            convDy = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convDz = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             ConversionParam = GeoLibrary.ConversionParameters.SetConversion(convDx, convDy, convDz)
                         Case "P"
@@ -753,21 +755,21 @@ Public Module CrsFiles
 
                             prjValue = xElem.Element("shift").Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDx = Left(prjValue, comma - 1)
+                            convDx = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDy = Left(prjValue, comma - 1)
-                            convDz = Mid(prjValue, comma + 1)
+                            convDy = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convDz = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             xOrigin = xElem.Element("rotation")
                             strValue = xOrigin.Attribute("unit").Value
                             prjValue = xOrigin.Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRxs = Left(prjValue, comma - 1)
+                            convRxs = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRys = Left(prjValue, comma - 1)
-                            convRzs = Mid(prjValue, comma + 1)
+                            convRys = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convRzs = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             convCase = UCase(Left(strValue, 1))
                             ' Rotation units: D is degrees and S is arc seconds. Any other
@@ -799,21 +801,21 @@ Public Module CrsFiles
 
                             prjValue = xElem.Element("shift").Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDx = Left(prjValue, comma - 1)
+                            convDx = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDy = Left(prjValue, comma - 1)
-                            convDz = Mid(prjValue, comma + 1)
+                            convDy = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convDz = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             xOrigin = xElem.Element("rotation")
                             strValue = xOrigin.Attribute("unit").Value
                             prjValue = xOrigin.Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRxs = Left(prjValue, comma - 1)
+                            convRxs = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRys = Left(prjValue, comma - 1)
-                            convRzs = Mid(prjValue, comma + 1)
+                            convRys = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convRzs = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             convCase = UCase(Left(strValue, 1))
                             Select Case convCase
@@ -843,21 +845,21 @@ Public Module CrsFiles
 
                             prjValue = xElem.Element("shift").Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDx = Left(prjValue, comma - 1)
+                            convDx = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convDy = Left(prjValue, comma - 1)
-                            convDz = Mid(prjValue, comma + 1)
+                            convDy = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convDz = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             xOrigin = xElem.Element("rotation")
                             strValue = xOrigin.Attribute("unit").Value
                             prjValue = xOrigin.Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRxs = Left(prjValue, comma - 1)
+                            convRxs = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRys = Left(prjValue, comma - 1)
-                            convRzs = Mid(prjValue, comma + 1)
+                            convRys = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convRzs = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             convCase = UCase(Left(strValue, 1))
                             Select Case convCase
@@ -875,11 +877,11 @@ Public Module CrsFiles
                             convScP = xElem.Element("scalefactor").Value
                             prjValue = xElem.Element("referencepoint").Value
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRpX = Left(prjValue, comma - 1)
+                            convRpX = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
                             prjValue = Mid(prjValue, comma + 1)
                             comma = InStr(prjValue, ",", CompareMethod.Text)
-                            convRpY = Left(prjValue, comma - 1)
-                            convRpZ = Mid(prjValue, comma + 1)
+                            convRpY = Double.Parse(Left(prjValue, comma - 1), Globalization.CultureInfo.InvariantCulture)
+                            convRpZ = Double.Parse(Mid(prjValue, comma + 1), Globalization.CultureInfo.InvariantCulture)
 
                             ConversionParam = GeoLibrary.ConversionParameters.SetConversion(convDx, _
                                                                                             convDy, _
@@ -913,7 +915,7 @@ Public Module CrsFiles
     ''' <param name="Projection">Projection parameters of the datum</param>
     ''' <param name="ConversionParam">Conversion parameters of the datum</param>
     ''' <returns>True if function is successful, false otherwise</returns>
-    ''' <remarks></remarks> 
+    ''' <remarks>Numbers joined by commas are written with "." as the decimal mark, as LoadDatumX reads them.</remarks>
     Function SaveDatumX(ByVal FileName As String, ByRef Ellipsoid As Ellipsoid, ByRef Projection As ProjectionParam, ByRef ConversionParam As ConversionParameters) As Boolean
         Dim myXmlDoc As New XDocument
         Dim aux1 As XElement
@@ -974,11 +976,11 @@ Public Module CrsFiles
                 xProj10.SetAttributeValue("unit", "degree")
                 ' Written as longitude,latitude in degrees. The "degree" unit makes the loader
                 ' apply DegRad when it reads the pair back.
-                xProj10.Value = RadDeg(Projection.LongOrigin) & "," & RadDeg(Projection.LatOrigin)
+                xProj10.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
                 xProj12 = New XElement("scalefactor")
                 xProj12.Value = Projection.OriginScale
                 xProj11 = New XElement("falsecoords")
-                xProj11.Value = Projection.FalseEasting & "," & Projection.FalseNorthing
+                xProj11.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
                 'add projection elements (TMerc)
                 xProje.Add(xProj10)
                 xProje.Add(xProj12)
@@ -989,11 +991,11 @@ Public Module CrsFiles
                 'set element of projection (Merc)
                 xProj7 = New XElement("origin")
                 xProj7.SetAttributeValue("unit", "degree")
-                xProj7.Value = RadDeg(Projection.LongOrigin) & "," & RadDeg(Projection.LatOrigin)
+                xProj7.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
                 xProj9 = New XElement("scalefactor")
                 xProj9.Value = Projection.OriginScale
                 xProj8 = New XElement("falsecoords")
-                xProj8.Value = Projection.FalseEasting & "," & Projection.FalseNorthing
+                xProj8.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
                 'add projection elements (Merc)
                 xProje.Add(xProj7)
                 xProje.Add(xProj9)
@@ -1004,11 +1006,11 @@ Public Module CrsFiles
                 'set element of projection (LCC1)
                 xProj2 = New XElement("origin")
                 xProj2.SetAttributeValue("unit", "degree")
-                xProj2.Value = RadDeg(Projection.LongOrigin) & "," & RadDeg(Projection.LatOrigin)
+                xProj2.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
                 XProj6 = New XElement("scalefactor")
                 XProj6.Value = Projection.OriginScale
                 xProj5 = New XElement("falsecoords")
-                xProj5.Value = Projection.FalseEasting & "," & Projection.FalseNorthing
+                xProj5.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
                 'add projection elements (LCC1)
                 xProje.Add(xProj2)
                 xProje.Add(XProj6)
@@ -1019,12 +1021,12 @@ Public Module CrsFiles
                 'set element of projection (LCC2)
                 xProj13 = New XElement("origin")
                 xProj13.SetAttributeValue("unit", "degree")
-                xProj13.Value = RadDeg(Projection.LongOrigin) & "," & RadDeg(Projection.LatOrigin)
+                xProj13.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
                 xProj14 = New XElement("stdparallel")
                 xProj14.SetAttributeValue("unit", "degree")
-                xProj14.Value = RadDeg(Projection.FirstParallel) & "," & RadDeg(Projection.SecondParallel)
+                xProj14.Value = RadDeg(Projection.FirstParallel).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.SecondParallel).ToString(Globalization.CultureInfo.InvariantCulture)
                 xProj15 = New XElement("falsecoords")
-                xProj15.Value = Projection.FalseEasting & "," & Projection.FalseNorthing
+                xProj15.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
                 'add projection elements (LCC2)
                 xProje.Add(xProj13)
                 xProje.Add(xProj14)
@@ -1050,16 +1052,16 @@ Public Module CrsFiles
         xConve.SetAttributeValue("method", ConversionParam.Method)
         'set elements
         xConv1 = New XElement("shift")
-        xConv1.Value = ConversionParam.DeltaX & "," & ConversionParam.DeltaY & "," & ConversionParam.DeltaZ
+        xConv1.Value = ConversionParam.DeltaX.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.DeltaY.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.DeltaZ.ToString(Globalization.CultureInfo.InvariantCulture)
         xConv2 = New XElement("rotation")
         ' Written in arc seconds from the Rotation...sec properties. The "second" unit makes
         ' the loader divide by 3600 and apply DegRad.
         xConv2.SetAttributeValue("unit", "second")
-        xConv2.Value = ConversionParam.RotationXsec & "," & ConversionParam.RotationYsec & "," & ConversionParam.RotationZsec
+        xConv2.Value = ConversionParam.RotationXsec.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationYsec.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationZsec.ToString(Globalization.CultureInfo.InvariantCulture)
         xConv3 = New XElement("scalefactor")
         xConv3.Value = ConversionParam.ScaleFactorPPM
         xConv4 = New XElement("referencepoint")
-        xConv4.Value = ConversionParam.RotationPointX & "," & ConversionParam.RotationPointY & "," & ConversionParam.RotationPointZ
+        xConv4.Value = ConversionParam.RotationPointX.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationPointY.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationPointZ.ToString(Globalization.CultureInfo.InvariantCulture)
         ' All four elements are built, but only those the method needs are attached, matching
         ' what the loader reads for each letter.
         Select Case UCase(Left(ConversionParam.Method, 1))

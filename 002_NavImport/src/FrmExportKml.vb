@@ -193,7 +193,7 @@ Public Class frmExportKml
             BgwCreateKml.ReportProgress(outprog)
 
             'Loop for points in the same run
-            Do While True
+            Do While n <= NavPoints AndAlso LinePrevName = NavData(n).line
                 TempNavevent.X = NavData(n).X
                 TempNavevent.Y = NavData(n).Y
                 TempNavevent.Z = If(KmlUseZ, NavData(n).Z, 0)
@@ -214,24 +214,13 @@ Public Class frmExportKml
                     End If
                 End If
 
-                ' Exits after processing index NavPoints. NavData(n + 1) is read only while n <
-                ' NavPoints.
-                If n >= NavPoints Then
-                    Exit Do
-                End If
-                If LinePrevName <> NavData(n + 1).line Then
-                    KmlDoc.Add(KmlRunLine)
-                    ' Advances n so the outer loop starts the new line at its first record.
-                    n = n + 1
-                    Exit Do
-                End If
                 n = n + 1
             Loop
 
-            ' Reached only after the last record. The final folder is added here because the
-            ' line-change branch above did not add it.
-            If n >= NavPoints Then
-                KmlDoc.Add(KmlRunLine)
+            ' The line ends at a change of line name or after index NavPoints. n is then the next
+            ' line's first record, and the outer loop starts it, even when it is a single record.
+            KmlDoc.Add(KmlRunLine)
+            If n > NavPoints Then
                 Exit Do
             End If
         Loop
@@ -249,8 +238,8 @@ Public Class frmExportKml
     'BackgroundWorker: WorkCompleted
     Private Sub BgwCreateKml_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwCreateKml.RunWorkerCompleted
         ' Runs on success and on error alike. It re-enables the settings and allows the form to
-        ' close again.
-        LbProgress.Text = "Done: 100%"
+        ' close again; an error is shown instead of the completion.
+        LbProgress.Text = If(e.Error Is Nothing, "Done: 100%", "Export failed")
         BtConvParam.Enabled = True
         BtCreateKml.Enabled = True
         BtOpenKml.Enabled = True
@@ -258,6 +247,7 @@ Public Class frmExportKml
         BtSelEllipsoid.Enabled = True
         BtSelProjection.Enabled = True
         IsClosable = True
+        If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, "Export to KML", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
     'FormatCrs
     Private Function FormatCrs(ByVal Ellipsoid As Ellipsoid, ByVal Projection As ProjectionParam, ByVal ConvParam As ConversionParameters, ByRef TextEllipsoid As String, ByRef TextProjecion As String, ByRef TextConversion As String) As Boolean

@@ -305,40 +305,40 @@ Module Func_P190
         ' 10-parameter methods. It is always written in arc seconds.
         Dim tmpConver As New XElement("rotation")
         tmpConver.SetAttributeValue("unit", "sec")
-        tmpConver.Value = CStr(HeaderDefinition.SrvPrctSft.RotationXsec) & "," &
-                          CStr(HeaderDefinition.SrvPrctSft.RotationYsec) & "," &
-                          CStr(HeaderDefinition.SrvPrctSft.RotationZsec)
+        tmpConver.Value = HeaderDefinition.SrvPrctSft.RotationXsec.ToString(CultureInfo.InvariantCulture) & "," &
+                          HeaderDefinition.SrvPrctSft.RotationYsec.ToString(CultureInfo.InvariantCulture) & "," &
+                          HeaderDefinition.SrvPrctSft.RotationZsec.ToString(CultureInfo.InvariantCulture)
 
         ' Each method writes exactly the elements its load branch reads. GC3p writes the shift
         ' only. PV7p and CF7p add rotation and scalefactor. MB10p also adds referencepoint.
         Select Case HeaderDefinition.SrvPrctSft.ShortMethod
 
             Case "GC3p"
-                ConvXML.Add(New XElement("shift", CStr(HeaderDefinition.SrvPrctSft.DeltaX) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaY) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaZ)))
+                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
 
             Case "PV7p", "CF7p"
-                ConvXML.Add(New XElement("shift", CStr(HeaderDefinition.SrvPrctSft.DeltaX) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaY) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaZ)))
+                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
                 ConvXML.Add(tmpConver)
                 ConvXML.Add(New XElement("scalefactor", CStr(HeaderDefinition.SrvPrctSft.ScaleFactorPPM)))
 
             Case "MB10p"
 
-                ConvXML.Add(New XElement("shift", CStr(HeaderDefinition.SrvPrctSft.DeltaX) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaY) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaZ)))
+                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
                 ConvXML.Add(tmpConver)
                 ConvXML.Add(New XElement("scalefactor", CStr(HeaderDefinition.SrvPrctSft.ScaleFactorPPM)))
-                ConvXML.Add(New XElement("referencepoint", CStr(HeaderDefinition.SrvPrctSft.RotationPointX) & "," &
-                                                           CStr(HeaderDefinition.SrvPrctSft.RotationPointY) & "," &
-                                                           CStr(HeaderDefinition.SrvPrctSft.RotationPointZ)))
+                ConvXML.Add(New XElement("referencepoint", HeaderDefinition.SrvPrctSft.RotationPointX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           HeaderDefinition.SrvPrctSft.RotationPointY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           HeaderDefinition.SrvPrctSft.RotationPointZ.ToString(CultureInfo.InvariantCulture)))
             Case Else
-                ConvXML.Add(New XElement("shift", CStr(HeaderDefinition.SrvPrctSft.DeltaX) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaY) & "," &
-                                                  CStr(HeaderDefinition.SrvPrctSft.DeltaZ)))
+                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
 
         End Select
 
@@ -354,9 +354,10 @@ Module Func_P190
 
     ''' <summary>
     ''' Reads a header written by SaveP190Header. HeaderDefinition is replaced only at the very end,
-    ''' so on a False return the caller's header is left untouched. The reads of the H-fields and of
-    ''' the two datum sections sit outside any Try, so a missing or badly formatted value there
-    ''' throws to the caller instead of returning False.
+    ''' so on a False return the caller's header is left untouched. The reads of the H-fields sit
+    ''' outside any Try, so a missing or badly formatted value there throws to the caller instead of
+    ''' returning False; a datum section that does not load returns False. Numbers joined by commas
+    ''' are written and read with "." as the decimal mark.
     ''' </summary>
     Public Function LoadP190Header(ByRef HeaderDefinition As p190header, FileName As String) As Boolean
 
@@ -388,7 +389,7 @@ Module Func_P190
         tmpHeader.DetPos = P190.Descendants("H0500").Value
         tmpHeader.DetPrc = P190.Descendants("H0600").Value
         tmpHeader.DscrPosSys = P190.Descendants("H0700").Value
-        tmpHeader.GmtSft = CDec(P190.Descendants("H1000").Value)
+        tmpHeader.GmtSft = Decimal.Parse(P190.Descendants("H1000").Value, CultureInfo.InvariantCulture)
         ' H1700 holds two parts joined by "|" in SaveP190Header. A value without "|" gives a
         ' one-element array here.
         tmpHeader.VertDat = Split(P190.Descendants("H1700").Value, "|")
@@ -476,10 +477,10 @@ Module Func_P190
         End Try
 
         ' Surveyed datum
-        LoadDatumXElement(P190.Descendants("SurveyedDatum").First, tmpHeader.SrvEll, tmpHeader.SrvPrj, tmpHeader.SrvSft)
+        If Not LoadDatumXElement(P190.Descendants("SurveyedDatum").First, tmpHeader.SrvEll, tmpHeader.SrvPrj, tmpHeader.SrvSft) Then Return False
 
         ' Processed datum
-        LoadDatumXElement(P190.Descendants("ProcessedDatum").First, tmpHeader.PrcEll, tmpHeader.PrcPrj, tmpHeader.PrcSft)
+        If Not LoadDatumXElement(P190.Descendants("ProcessedDatum").First, tmpHeader.PrcEll, tmpHeader.PrcPrj, tmpHeader.PrcSft) Then Return False
 
         ' Surveyed to processed conversion
 
@@ -519,20 +520,20 @@ Module Func_P190
 
                         Case "G"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ, ConversionParam)
 
                         Case "P", "C"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             Readparam = Split(ConvNode.Element("rotation").Value, ",")
-                            RotX = CDbl(Readparam(0))
-                            RotY = CDbl(Readparam(1))
-                            RotZ = CDbl(Readparam(2))
+                            RotX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             ' SaveP190Header always writes rotations in seconds. Example: 1 sec
                             ' becomes 1/3600 deg, about 4.848E-6 rad. A unit other than DEG or SEC
                             ' leaves the values exactly as read.
@@ -562,13 +563,13 @@ Module Func_P190
 
                         Case "M"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             Readparam = Split(ConvNode.Element("rotation").Value, ",")
-                            RotX = CDbl(Readparam(0))
-                            RotY = CDbl(Readparam(1))
-                            RotZ = CDbl(Readparam(2))
+                            RotX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             Select Case UCase(Left(ConvNode.Element("rotation").Attribute("unit").Value, 3))
                                 Case "DEG"
                                     RotX = DegRad(RotX)
@@ -582,9 +583,9 @@ Module Func_P190
                             End Select
                             ScaleFac = CDbl(ConvNode.Element("scalefactor").Value)
                             Readparam = Split(ConvNode.Element("referencepoint").Value, ",")
-                            RotationPointX = CDbl(Readparam(0))
-                            RotationPointY = CDbl(Readparam(1))
-                            RotationPointZ = CDbl(Readparam(2))
+                            RotationPointX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotationPointY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotationPointZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ,
                                                                            RotX, RotY, RotZ, ScaleFac,
                                                                            RotationPointX, RotationPointY, RotationPointZ,
@@ -676,41 +677,41 @@ Module Func_P190
                 ProjXElement.SetAttributeValue("method", "TMerc")
                 ' The origin is written longitude first, then latitude. The loader reads it in
                 ' this order, even though SetTMerc takes latitude first.
-                Dim OriginNode As New XElement("origin", CStr(RadDeg(Projection.LongOrigin)) & "," & CStr(RadDeg(Projection.LatOrigin)))
+                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(New XElement("scalefactor", CStr(Projection.OriginScale)))
-                ProjXElement.Add(New XElement("falsecoords", CStr(Projection.FalseEasting) & "," & CStr(Projection.FalseNorthing)))
+                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
             Case "MERC"
                 ProjXElement.SetAttributeValue("method", "Merc")
                 Dim OriginNode As New XElement("origin")
                 OriginNode.SetAttributeValue("unit", "deg")
-                OriginNode.Value = CStr(RadDeg(Projection.LongOrigin)) & "," & CStr(RadDeg(Projection.LatOrigin))
+                OriginNode.Value = RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture)
                 Dim ScaleNode As New XElement("scalefactor")
                 ScaleNode.Value = CStr(Projection.OriginScale)
                 Dim FalseNode As New XElement("falsecoords")
-                FalseNode.Value = CStr(Projection.FalseEasting) & "," & CStr(Projection.FalseNorthing)
+                FalseNode.Value = Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(ScaleNode)
                 ProjXElement.Add(FalseNode)
             Case "LCC1"
                 ProjXElement.SetAttributeValue("method", "LCC1")
-                Dim OriginNode As New XElement("origin", CStr(RadDeg(Projection.LongOrigin)) & "," & CStr(RadDeg(Projection.LatOrigin)))
+                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(New XElement("scalefactor", CStr(Projection.OriginScale)))
-                ProjXElement.Add(New XElement("falsecoords", CStr(Projection.FalseEasting) & "," & CStr(Projection.FalseNorthing)))
+                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
             Case "LCC2"
                 ProjXElement.SetAttributeValue("method", "LCC2")
-                Dim OriginNode As New XElement("origin", CStr(RadDeg(Projection.LongOrigin)) & "," & CStr(RadDeg(Projection.LatOrigin)))
+                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ' LCC2 writes standard parallels instead of a scale factor. The LCC2 load branch
                 ' reads no scalefactor.
-                Dim StdParNode As New XElement("stdparallel", CStr(RadDeg(Projection.FirstParallel)) & "," & CStr(RadDeg(Projection.SecondParallel)))
+                Dim StdParNode As New XElement("stdparallel", RadDeg(Projection.FirstParallel).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.SecondParallel).ToString(CultureInfo.InvariantCulture))
                 StdParNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(StdParNode)
-                ProjXElement.Add(New XElement("falsecoords", CStr(Projection.FalseEasting) & "," & CStr(Projection.FalseNorthing)))
+                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
             ' Any other method name is written as UTM zone 31 North, so reading the file back
             ' yields that projection, not the original one.
             Case Else
@@ -731,37 +732,37 @@ Module Func_P190
 
         Dim RotationNode As New XElement("rotation")
         RotationNode.SetAttributeValue("unit", "sec")
-        RotationNode.Value = CStr(ConversionParam.RotationXsec) & "," &
-                             CStr(ConversionParam.RotationYsec) & "," &
-                             CStr(ConversionParam.RotationZsec)
+        RotationNode.Value = ConversionParam.RotationXsec.ToString(CultureInfo.InvariantCulture) & "," &
+                             ConversionParam.RotationYsec.ToString(CultureInfo.InvariantCulture) & "," &
+                             ConversionParam.RotationZsec.ToString(CultureInfo.InvariantCulture)
         ' Each method writes the same element set as the SurveyedProcessedConversion block in
         ' SaveP190Header, so both sections share one reader layout.
         Select Case ConversionParam.ShortMethod
 
             Case "GC3p"
-                ConvertXelement.Add(New XElement("shift", CStr(ConversionParam.DeltaX) & "," &
-                                                           CStr(ConversionParam.DeltaY) & "," &
-                                                           CStr(ConversionParam.DeltaZ)))
+                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
 
             Case "PV7p", "CF7p"
-                ConvertXelement.Add(New XElement("shift", CStr(ConversionParam.DeltaX) & "," &
-                                                           CStr(ConversionParam.DeltaY) & "," &
-                                                           CStr(ConversionParam.DeltaZ)))
+                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
                 ConvertXelement.Add(RotationNode)
                 ConvertXelement.Add(New XElement("scalefactor", CStr(ConversionParam.ScaleFactorPPM)))
             Case "MB10p"
-                ConvertXelement.Add(New XElement("shift", CStr(ConversionParam.DeltaX) & "," &
-                                                           CStr(ConversionParam.DeltaY) & "," &
-                                                           CStr(ConversionParam.DeltaZ)))
+                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
                 ConvertXelement.Add(RotationNode)
                 ConvertXelement.Add(New XElement("scalefactor", CStr(ConversionParam.ScaleFactorPPM)))
-                ConvertXelement.Add(New XElement("referencepoint", CStr(ConversionParam.RotationPointX) & "," &
-                                                                   CStr(ConversionParam.RotationPointY) & "," &
-                                                                   CStr(ConversionParam.RotationPointZ)))
+                ConvertXelement.Add(New XElement("referencepoint", ConversionParam.RotationPointX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                                   ConversionParam.RotationPointY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                                   ConversionParam.RotationPointZ.ToString(CultureInfo.InvariantCulture)))
             Case Else
-                ConvertXelement.Add(New XElement("shift", CStr(ConversionParam.DeltaX) & "," &
-                                                           CStr(ConversionParam.DeltaY) & "," &
-                                                           CStr(ConversionParam.DeltaZ)))
+                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
+                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
 
         End Select
 
@@ -857,8 +858,8 @@ Module Func_P190
 
                                 unitString = originNode.Attribute("unit").Value
                                 projLine = Split(originNode.Value, ",")
-                                Lng = CDbl(projLine(0))
-                                Lat = CDbl(projLine(1))
+                                Lng = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                Lat = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
                                 ' The origin is converted to radians only when the unit starts
                                 ' with "D". Any other unit leaves the values as read.
                                 If UCase(Left(unitString, 1)) = "D" Then
@@ -868,8 +869,8 @@ Module Func_P190
 
                                 Az = CDbl(ProjNode.Element("scalefactor").Value)
                                 projLine = Split(ProjNode.Element("falsecoords").Value, ",")
-                                FalseEasting = CDbl(projLine(0))
-                                FalseNorthing = CDbl(projLine(1))
+                                FalseEasting = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                FalseNorthing = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
 
                                 Projection = ProjectionParam.SetTMerc(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
                             Case "MERC"
@@ -877,8 +878,8 @@ Module Func_P190
 
                                 unitString = originNode.Attribute("unit").Value
                                 projLine = Split(originNode.Value, ",")
-                                Lng = CDbl(projLine(0))
-                                Lat = CDbl(projLine(1))
+                                Lng = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                Lat = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
                                 If UCase(Left(unitString, 1)) = "D" Then
                                     Lng = DegRad(Lng)
                                     Lat = DegRad(Lat)
@@ -886,8 +887,8 @@ Module Func_P190
 
                                 Az = CDbl(ProjNode.Element("scalefactor").Value)
                                 projLine = Split(ProjNode.Element("falsecoords").Value, ",")
-                                FalseEasting = CDbl(projLine(0))
-                                FalseNorthing = CDbl(projLine(1))
+                                FalseEasting = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                FalseNorthing = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
 
                                 ' SetMerc gets only the longitude of the origin, the scale factor
                                 ' and the false coordinates.
@@ -896,8 +897,8 @@ Module Func_P190
                                 Dim originNode As XElement = ProjNode.Element("origin")
                                 unitString = originNode.Attribute("unit").Value
                                 projLine = Split(originNode.Value, ",")
-                                Lng = CDbl(projLine(0))
-                                Lat = CDbl(projLine(1))
+                                Lng = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                Lat = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
                                 If UCase(Left(unitString, 1)) = "D" Then
                                     Lng = DegRad(Lng)
                                     Lat = DegRad(Lat)
@@ -905,16 +906,16 @@ Module Func_P190
 
                                 Az = CDbl(ProjNode.Element("scalefactor").Value)
                                 projLine = Split(ProjNode.Element("falsecoords").Value, ",")
-                                FalseEasting = CDbl(projLine(0))
-                                FalseNorthing = CDbl(projLine(1))
+                                FalseEasting = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                FalseNorthing = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
 
                                 Projection = ProjectionParam.SetLambertConical1parallel(Lat, Lng, Az, FalseEasting, FalseNorthing, ProjName)
                             Case "LCC2"
                                 Dim originNode As XElement = ProjNode.Element("origin")
                                 unitString = originNode.Attribute("unit").Value
                                 projLine = Split(originNode.Value, ",")
-                                Lng = CDbl(projLine(0))
-                                Lat = CDbl(projLine(1))
+                                Lng = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                Lat = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
                                 If UCase(Left(unitString, 1)) = "D" Then
                                     Lng = DegRad(Lng)
                                     Lat = DegRad(Lat)
@@ -923,8 +924,8 @@ Module Func_P190
                                 Dim stdParNode As XElement = ProjNode.Element("stdparallel")
                                 unitString = stdParNode.Attribute("unit").Value
                                 projLine = Split(stdParNode.Value, ",")
-                                FirstParallel = CDbl(projLine(0))
-                                SecondParallel = CDbl(projLine(1))
+                                FirstParallel = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                SecondParallel = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
                                 ' The standard parallels carry their own unit attribute, checked
                                 ' separately from the origin's.
                                 If UCase(Left(unitString, 1)) = "D" Then
@@ -933,8 +934,8 @@ Module Func_P190
                                 End If
 
                                 projLine = Split(ProjNode.Element("falsecoords").Value, ",")
-                                FalseEasting = CDbl(projLine(0))
-                                FalseNorthing = CDbl(projLine(1))
+                                FalseEasting = Double.Parse(projLine(0), CultureInfo.InvariantCulture)
+                                FalseNorthing = Double.Parse(projLine(1), CultureInfo.InvariantCulture)
 
                                 Projection = ProjectionParam.SetLambertConical2parallels(Lat, Lng, FirstParallel, SecondParallel,
                                                                                     FalseEasting, FalseNorthing, ProjName)
@@ -964,20 +965,20 @@ Module Func_P190
 
                         Case "G"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ, DatumName)
 
                         Case "P", "C"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             Readparam = Split(ConvNode.Element("rotation").Value, ",")
-                            RotX = CDbl(Readparam(0))
-                            RotY = CDbl(Readparam(1))
-                            RotZ = CDbl(Readparam(2))
+                            RotX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
 
                             unitString = ConvNode.Element("rotation").Attribute("unit").Value
                             ' SaveDatumXElement writes rotations in seconds, which are divided by
@@ -1008,13 +1009,13 @@ Module Func_P190
 
                         Case "M"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
-                            TransX = CDbl(Readparam(0))
-                            TransY = CDbl(Readparam(1))
-                            TransZ = CDbl(Readparam(2))
+                            TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             Readparam = Split(ConvNode.Element("rotation").Value, ",")
-                            RotX = CDbl(Readparam(0))
-                            RotY = CDbl(Readparam(1))
-                            RotZ = CDbl(Readparam(2))
+                            RotX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
 
                             unitString = ConvNode.Element("rotation").Attribute("unit").Value
                             Select Case UCase(Left(unitString, 3))
@@ -1033,9 +1034,9 @@ Module Func_P190
                             ' The reference point must hold three comma-separated numbers. Fewer
                             ' parts throw and return False.
                             Readparam = Split(ConvNode.Element("referencepoint").Value, ",")
-                            RotationPointX = CDbl(Readparam(0))
-                            RotationPointY = CDbl(Readparam(1))
-                            RotationPointZ = CDbl(Readparam(2))
+                            RotationPointX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
+                            RotationPointY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
+                            RotationPointZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
                             ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ,
                                                                            RotX, RotY, RotZ, ScaleFac,
                                                                            RotationPointX, RotationPointY,

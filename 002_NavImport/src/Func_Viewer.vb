@@ -353,7 +353,10 @@ Module Func_Viewer
                     End If
                 Next
             Next
+            DtmFont.Dispose()
+            myBrush.Dispose()
         End If
+        DtmPen.Dispose()
 
         Return True
 
@@ -391,7 +394,10 @@ Module Func_Viewer
                     Graph.DrawString(DtmStampa, DtmFont, myBrush, DtmX, DtmY)
                 End If
             Next
+            DtmFont.Dispose()
+            myBrush.Dispose()
         End If
+        DtmPen.Dispose()
 
         Return True
 

@@ -26,7 +26,7 @@ Public Class NavView
             Return True
         End If
 
-        Return True
+        Return MyBase.IsInputKey(keyData)
 
     End Function
 
@@ -530,6 +530,10 @@ Public Class NavView
         pcrlabelenabled.Dispose()
         pcrsimbEnabled.Dispose()
         pbordersimb.Dispose()
+        brushBg.Dispose()
+        brushFg.Dispose()
+        mainfont.Dispose()
+        associatedfont.Dispose()
 
         pg.Dispose()
 

@@ -535,6 +535,10 @@ Public Class ProfileView
         labelpen.Dispose()
         simbpen.Dispose()
         RawNavPen.Dispose()
+        trackbrush.Dispose()
+        labelbrush.Dispose()
+        trackfont.Dispose()
+        labelfont.Dispose()
         mainwinp.Dispose()
         Return True
     End Function

@@ -38,6 +38,7 @@ Public Class dlgColTbl
         TableLayoutPanel1.Left = 0
 
         fillcoltbl(frmMain.arrRGB, g, graphorigin, graphcell)
+        g.Dispose()
 
     End Sub
 
@@ -79,6 +80,7 @@ Public Class dlgColTbl
         Dim g As Graphics = Me.CreateGraphics()
         g.Clear(Color.Black)
         fillcoltbl(frmMain.arrRGB, g, graphorigin, graphcell)
+        g.Dispose()
     End Sub
 
     Private Sub BtLoadFile_Click(sender As System.Object, e As System.EventArgs) Handles BtLoadFile.Click
@@ -91,6 +93,7 @@ Public Class dlgColTbl
             Dim g As Graphics = Me.CreateGraphics()
             g.Clear(Color.Black)
             fillcoltbl(frmMain.arrRGB, g, graphorigin, graphcell)
+            g.Dispose()
 
         End If
 

@@ -45,11 +45,12 @@ Public Class frmColSel
         ' fillcoltbl gets the same origin and cell size that build grid, so drawing and
         ' hit-testing stay aligned.
         fillcoltbl(ColArray, g, graphorigin, graphcell)
+        g.Dispose()
         Label1.Text = "Color: " & colsel & " RGB: " & ColArray(colsel).R & "," & ColArray(colsel).G & "," & ColArray(colsel).B
     End Sub
     Private Sub frmColSel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim g As Graphics
-        g = Me.CreateGraphics
+        g = e.Graphics
         g.Clear(Color.Black)
         fillcoltbl(ColArray, g, graphorigin, graphcell)
         Label1.Text = "Color: " & colsel & " RGB: " & ColArray(colsel).R & "," & ColArray(colsel).G & "," & ColArray(colsel).B

@@ -129,6 +129,11 @@ Public Class frmDateTimeFormat
         End If
     End Sub
 
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
+        ' An edited format has to pass Try Parse again before OK.
+        ButtonOK.Enabled = False
+    End Sub
+
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
         ' Only OK updates the format, so after Cancel TimeFormat still returns the one passed in.
         DateTimeFormat = TextBox1.Text

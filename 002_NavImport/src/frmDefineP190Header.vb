@@ -29,8 +29,8 @@ Public Class frmDefineP190Header
 
     End Property
     ''' <summary>
-    ''' True means HdrDef is not known to match the file in XmlName. It is set by Load, New, Open
-    ''' and Save; editing a field does not set it.
+    ''' True means HdrDef holds edits that the file in XmlName does not: a header passed in without
+    ''' a file, or one edited since it was opened or saved. A fresh New header holds none.
     ''' </summary>
     Private IsChanged As Boolean
 
@@ -72,15 +72,9 @@ Public Class frmDefineP190Header
         For I As Integer = 0 To HdrDef.Vsls.Count - 1
             LstVsl.Items.Add(HdrDef.Vsls(I).VesselName)
         Next
-        ' Requires at least one vessel. The source and streamer lists below are always filled from
-        ' vessel 0, whatever vessel is selected afterwards.
+        ' Requires at least one vessel. Selecting it fills the source and streamer lists through
+        ' LstVsl_SelectedIndexChanged.
         LstVsl.SelectedIndex = 0
-        For I As Integer = 0 To HdrDef.Vsls(0).Sources.Count - 1
-            LstSrc.Items.Add(HdrDef.Vsls(0).Sources(I))
-        Next
-        For I As Integer = 0 To HdrDef.Vsls(0).Streamers.Count - 1
-            LstStr.Items.Add(HdrDef.Vsls(0).Streamers(I))
-        Next
 
         ' Offsets
         Dim txt As String
@@ -90,8 +84,8 @@ Public Class frmDefineP190Header
         Next
         ' Items.Clear leaves SelectedIndex at -1, so setting it to 0 always raises
         ' SelectedIndexChanged. That handler is what fills the vessel ID, type and X/Y labels for
-        ' the first offset. Requires at least one offset, or the assignment throws.
-        LstOffset.SelectedIndex = 0
+        ' the first offset. A header without offsets selects none.
+        If LstOffset.Items.Count > 0 Then LstOffset.SelectedIndex = 0
 
         ' Survey datum
         LbSrvEll.Text = HdrDef.SrvEll.Name
@@ -132,6 +126,14 @@ Public Class frmDefineP190Header
     End Function
 
     Private Function UpdateHeaderDefinition() As Boolean
+
+        ' A typed value that differs from the header is an edit.
+        If HdrDef.SrvArea <> TbH0100.Text OrElse HdrDef.SrvDetail <> TbH0101.Text OrElse HdrDef.DetClt <> TbDetClt.Text OrElse
+           HdrDef.DetGeo <> TbDetGeo.Text OrElse HdrDef.DscrPosSys <> TbDetPosSys.Text OrElse HdrDef.DetPrc <> TbDetPrc.Text OrElse
+           HdrDef.LinePrfx <> TbLinePrx.Text OrElse HdrDef.DetPos <> TbPos.Text OrElse HdrDef.TapeVrs <> TbTapeVrs.Text OrElse
+           HdrDef.SrvDate <> DpSrvDate.Value OrElse HdrDef.TapeDate <> DpTapeDate.Value OrElse HdrDef.GmtSft <> NumGmtShift.Value Then
+            IsChanged = True
+        End If
 
         ' Survey details
         HdrDef.SrvArea = TbH0100.Text
@@ -181,9 +183,9 @@ Public Class frmDefineP190Header
     Private Sub TsmNewHeader_Click(sender As Object, e As EventArgs) Handles TsmNewHeader.Click
 
         UpdateHeaderDefinition()
-        ' The save prompt appears only when a file name is known and changes are pending.
+        ' The save prompt appears whenever changes are pending, with or without a file name.
         ' Otherwise the current header is discarded without asking.
-        If XmlName <> "" And IsChanged = True Then
+        If IsChanged = True Then
             If MessageBox.Show("Do you want to save the actual header definition?", "Warning",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 UpdateHeaderDefinition()
@@ -203,13 +205,13 @@ Public Class frmDefineP190Header
                 End If
             End If
             ' Both branches start from a fresh header with no file name, whatever the user
-            ' answered.
+            ' answered. It holds nothing to lose until it is edited.
             HdrDef = New p190header()
-            IsChanged = True
+            IsChanged = False
             XmlName = ""
         Else
             HdrDef = New p190header()
-            IsChanged = True
+            IsChanged = False
             XmlName = ""
         End If
         UpdateForm()
@@ -221,7 +223,7 @@ Public Class frmDefineP190Header
     Private Sub TsmOpenHeader_Click(sender As Object, e As EventArgs) Handles TsmOpenHeader.Click
 
         UpdateHeaderDefinition()
-        If XmlName <> "" And IsChanged = True Then
+        If IsChanged = True Then
             If MessageBox.Show("Do you want to save the actual header definition?", "Warning",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 UpdateHeaderDefinition()
@@ -237,8 +239,7 @@ Public Class frmDefineP190Header
                 SaveFileDialog1.RestoreDirectory = True
                 SaveFileDialog1.Title = "Save as..."
                 If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    SaveP190Header(HdrDef, SaveFileDialog1.FileName)
-
+                    If SaveP190Header(HdrDef, SaveFileDialog1.FileName) Then XmlName = SaveFileDialog1.FileName : IsChanged = False
                 End If
             End If
             Dim OpenFileDialog1 As New OpenFileDialog()
@@ -316,9 +317,8 @@ Public Class frmDefineP190Header
                 SaveFileDialog1.RestoreDirectory = True
                 SaveFileDialog1.Title = "Save as..."
                 If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    ' Saving through the dialog does not set XmlName or clear IsChanged, and the
-                    ' title is not refreshed here.
-                    SaveP190Header(HdrDef, SaveFileDialog1.FileName)
+                    ' The saved file becomes the header's file.
+                    If SaveP190Header(HdrDef, SaveFileDialog1.FileName) Then XmlName = SaveFileDialog1.FileName : IsChanged = False
                 End If
             End If
         Else
@@ -334,9 +334,11 @@ Public Class frmDefineP190Header
             SaveFileDialog1.RestoreDirectory = True
             SaveFileDialog1.Title = "Save as..."
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                SaveP190Header(HdrDef, SaveFileDialog1.FileName)
+                If SaveP190Header(HdrDef, SaveFileDialog1.FileName) Then XmlName = SaveFileDialog1.FileName : IsChanged = False
             End If
         End If
+        ' Refreshes the title.
+        UpdateForm()
 
         Return
 
@@ -345,27 +347,22 @@ Public Class frmDefineP190Header
     Private Sub TsmSaveAsHeader_Click(sender As Object, e As EventArgs) Handles TsmSaveAsHeader.Click
 
         UpdateHeaderDefinition()
-        ' Same path as Save: with a known existing file and pending changes, this writes to it
-        ' without showing the dialog.
+        ' With a known file and pending changes, the dialog starts at that file; Save As always
+        ' asks for the name.
         If XmlName <> "" And IsChanged = True Then
-            If IO.File.Exists(XmlName) Then
-                SaveP190Header(HdrDef, XmlName)
-                IsChanged = False
-            Else
-                Dim SaveFileDialog1 As New SaveFileDialog()
-                SaveFileDialog1.AddExtension = True
-                SaveFileDialog1.CheckPathExists = True
-                SaveFileDialog1.DefaultExt = "xml"
-                SaveFileDialog1.FileName = XmlName
-                SaveFileDialog1.Filter = "Xml P190 Header Definition (*.xml)|*.xml"
-                SaveFileDialog1.FilterIndex = 1
-                SaveFileDialog1.InitialDirectory = XmlName
-                SaveFileDialog1.OverwritePrompt = True
-                SaveFileDialog1.RestoreDirectory = True
-                SaveFileDialog1.Title = "Save as..."
-                If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    SaveP190Header(HdrDef, SaveFileDialog1.FileName)
-                End If
+            Dim SaveFileDialog1 As New SaveFileDialog()
+            SaveFileDialog1.AddExtension = True
+            SaveFileDialog1.CheckPathExists = True
+            SaveFileDialog1.DefaultExt = "xml"
+            SaveFileDialog1.FileName = XmlName
+            SaveFileDialog1.Filter = "Xml P190 Header Definition (*.xml)|*.xml"
+            SaveFileDialog1.FilterIndex = 1
+            SaveFileDialog1.InitialDirectory = XmlName
+            SaveFileDialog1.OverwritePrompt = True
+            SaveFileDialog1.RestoreDirectory = True
+            SaveFileDialog1.Title = "Save as..."
+            If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If SaveP190Header(HdrDef, SaveFileDialog1.FileName) Then XmlName = SaveFileDialog1.FileName : IsChanged = False
             End If
         Else
             Dim SaveFileDialog1 As New SaveFileDialog()
@@ -382,9 +379,11 @@ Public Class frmDefineP190Header
             SaveFileDialog1.RestoreDirectory = True
             SaveFileDialog1.Title = "Save as..."
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                SaveP190Header(HdrDef, SaveFileDialog1.FileName)
+                If SaveP190Header(HdrDef, SaveFileDialog1.FileName) Then XmlName = SaveFileDialog1.FileName : IsChanged = False
             End If
         End If
+        ' Refreshes the title.
+        UpdateForm()
 
         Return
 
@@ -400,6 +399,7 @@ Public Class frmDefineP190Header
             ' vessels, ReDim(2) gives indices 0..2 and the new vessel goes to index 2.
             ReDim Preserve HdrDef.Vsls(HdrDef.Vsls.Count)
             HdrDef.Vsls(HdrDef.Vsls.Count - 1) = New p190header.p190vessel(dlg.NewName)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -413,6 +413,7 @@ Public Class frmDefineP190Header
         If LstVsl.SelectedIndex >= 0 Then
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 HdrDef.Vsls(LstVsl.SelectedIndex).VesselName = dlg.NewName
+                IsChanged = True
                 UpdateForm()
             End If
         End If
@@ -422,7 +423,8 @@ Public Class frmDefineP190Header
     Private Sub BtVslDel_Click(sender As Object, e As EventArgs) Handles BtVslDel.Click
 
         UpdateHeaderDefinition()
-        If LstVsl.SelectedIndex >= 0 Then
+        ' A header keeps at least one vessel.
+        If LstVsl.SelectedIndex >= 0 And HdrDef.Vsls.Count > 1 Then
             If MessageBox.Show("Are you sure to delete the selected vessel?", "Warning",
                                MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
@@ -433,10 +435,30 @@ Public Class frmDefineP190Header
                     HdrDef.Vsls(I) = HdrDef.Vsls(I + 1)
                 Next
                 ReDim Preserve HdrDef.Vsls(HdrDef.Vsls.Count - 2)
+                ' Offsets keep pointing at their vessel: the 1-based IDs after it move down one.
+                For Each oft As p190header.p190offset In HdrDef.Ofts
+                    If oft.VesselID > LstVsl.SelectedIndex + 1 Then oft.VesselID -= 1
+                Next
+                IsChanged = True
 
                 UpdateForm()
             End If
         End If
+
+    End Sub
+
+    Private Sub LstVsl_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LstVsl.SelectedIndexChanged
+
+        ' The source and streamer lists show the selected vessel's entries, which their buttons edit.
+        LstSrc.Items.Clear()
+        LstStr.Items.Clear()
+        If LstVsl.SelectedIndex < 0 Then Return
+        For I As Integer = 0 To HdrDef.Vsls(LstVsl.SelectedIndex).Sources.Count - 1
+            LstSrc.Items.Add(HdrDef.Vsls(LstVsl.SelectedIndex).Sources(I))
+        Next
+        For I As Integer = 0 To HdrDef.Vsls(LstVsl.SelectedIndex).Streamers.Count - 1
+            LstStr.Items.Add(HdrDef.Vsls(LstVsl.SelectedIndex).Streamers(I))
+        Next
 
     End Sub
 
@@ -448,6 +470,7 @@ Public Class frmDefineP190Header
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Adds to the vessel selected in LstVsl, which must have a selection.
             HdrDef.Vsls(LstVsl.SelectedIndex).AddSource(dlg.NewName)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -461,6 +484,7 @@ Public Class frmDefineP190Header
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Both a vessel and a source must be selected; SelectedIndex is -1 when nothing is.
             HdrDef.Vsls(LstVsl.SelectedIndex).RenameSource(LstSrc.SelectedIndex, dlg.NewName)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -474,6 +498,7 @@ Public Class frmDefineP190Header
 
             ' Uses the selected vessel and the selected source. Both must have a selection.
             HdrDef.Vsls(LstVsl.SelectedIndex).DeleteSource(LstSrc.SelectedIndex)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -486,6 +511,7 @@ Public Class frmDefineP190Header
 
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             HdrDef.Vsls(LstVsl.SelectedIndex).AddStreamer(dlg.NewName)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -499,6 +525,7 @@ Public Class frmDefineP190Header
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Both a vessel and a streamer must be selected.
             HdrDef.Vsls(LstVsl.SelectedIndex).RenameStreamer(LstStr.SelectedIndex, dlg.NewName)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -512,6 +539,7 @@ Public Class frmDefineP190Header
 
             ' Uses the selected vessel and the selected streamer. Both must have a selection.
             HdrDef.Vsls(LstVsl.SelectedIndex).DeleteStreamer(LstStr.SelectedIndex)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -546,6 +574,7 @@ Public Class frmDefineP190Header
             HdrDef.Ofts(HdrDef.Ofts.Count - 1) =
                         New p190header.p190offset(dlg.OffsetName, dlg.SelectedVessel + 1,
                                                   dlg.OffsetPolar, dlg.Xrange, dlg.Yangle)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -554,6 +583,7 @@ Public Class frmDefineP190Header
     Private Sub BtOftEdit_Click(sender As Object, e As EventArgs) Handles BtOftEdit.Click
 
         UpdateHeaderDefinition()
+        If LstOffset.SelectedIndex < 0 Then Return
 
         Dim vsl(HdrDef.Vsls.Count - 1) As String
         For I As Integer = 0 To HdrDef.Vsls.Count - 1
@@ -569,6 +599,7 @@ Public Class frmDefineP190Header
             HdrDef.Ofts(LstOffset.SelectedIndex) =
                         New p190header.p190offset(dlg.OffsetName, dlg.SelectedVessel + 1,
                                                   dlg.OffsetPolar, dlg.Xrange, dlg.Yangle)
+            IsChanged = True
             UpdateForm()
         End If
 
@@ -577,15 +608,15 @@ Public Class frmDefineP190Header
     Private Sub BtOftDel_Click(sender As Object, e As EventArgs) Handles BtOftDel.Click
 
         UpdateHeaderDefinition()
-        If MessageBox.Show("Are you sure to delete the selected offset?", "Warning",
+        If LstOffset.SelectedIndex >= 0 AndAlso MessageBox.Show("Are you sure to delete the selected offset?", "Warning",
                    MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
-            ' Same shift-and-truncate as vessel deletion, using the selected offset index. Offset
-            ' vessel IDs are not renumbered when vessels are removed.
+            ' Same shift-and-truncate as vessel deletion, using the selected offset index.
             For I As Integer = LstOffset.SelectedIndex To HdrDef.Ofts.Count - 2
                 HdrDef.Ofts(I) = HdrDef.Ofts(I + 1)
             Next
             ReDim Preserve HdrDef.Ofts(HdrDef.Ofts.Count - 2)
+            IsChanged = True
 
             UpdateForm()
         End If
@@ -633,6 +664,7 @@ Public Class frmDefineP190Header
         OpenFileDialog1.Title = "Open..."
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             FileName = OpenFileDialog1.FileName
+            IsChanged = True
 
             ' The comparison is case-sensitive, so a name ending in ".CRSX" is read by LoadDatum
             ' instead of LoadDatumX.
@@ -670,6 +702,7 @@ Public Class frmDefineP190Header
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The edited ellipsoid is kept only on OK. UpdateForm refreshes the labels either way.
             HdrDef.SrvEll = dlg.SelectedEllipsoid
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -683,6 +716,7 @@ Public Class frmDefineP190Header
 
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             HdrDef.SrvPrj = dlg.SelectedProjection
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -698,6 +732,7 @@ Public Class frmDefineP190Header
             ' The shift edited here is the survey datum's parameters as returned by
             ' SelectedToWgs84.
             HdrDef.SrvSft = dlg.SelectedToWgs84
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -709,6 +744,7 @@ Public Class frmDefineP190Header
         ' When raised from UpdateForm, the fields were just filled from HdrDef, so this copy-back
         ' writes the same values.
         UpdateHeaderDefinition()
+        If HdrDef.UseSecondDatum <> ChkSecDatum.Checked Then IsChanged = True
         HdrDef.UseSecondDatum = ChkSecDatum.Checked
         BtPrcDatumLoad.Enabled = ChkSecDatum.Checked
         BtPrcDatumSave.Enabled = ChkSecDatum.Checked
@@ -757,6 +793,7 @@ Public Class frmDefineP190Header
         OpenFileDialog1.Title = "Open..."
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             FileName = OpenFileDialog1.FileName
+            IsChanged = True
 
             If Strings.Right(FileName, 4) = "crsx" Then
 
@@ -789,6 +826,7 @@ Public Class frmDefineP190Header
 
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             HdrDef.PrcEll = dlg.SelectedEllipsoid
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -802,6 +840,7 @@ Public Class frmDefineP190Header
 
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             HdrDef.PrcPrj = dlg.SelectedProjection
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -815,6 +854,7 @@ Public Class frmDefineP190Header
 
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             HdrDef.PrcSft = dlg.SelectedToWgs84
+            IsChanged = True
         End If
         UpdateForm()
         Return
@@ -829,6 +869,7 @@ Public Class frmDefineP190Header
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' This is the survey-to-processed shift shown in the last datum row.
             HdrDef.SrvPrctSft = dlg.SelectedToWgs84
+            IsChanged = True
         End If
         UpdateForm()
         Return

@@ -68,7 +68,9 @@ Public Class frmExpCoda
         ' Parametri della elaborazione in view
         WMain(0) = LbDestPath.Text
 
-        ' The path travels as the worker argument, so DoWork does not read the label.
+        ' The path travels as the worker argument, so DoWork does not read the label. A running
+        ' export is not started again.
+        If BgwExpCoda.IsBusy Then Exit Sub
         BgwExpCoda.RunWorkerAsync(WMain)
 
     End Sub
@@ -87,6 +89,7 @@ Public Class frmExpCoda
 
 
         Dim CodaNav() As Structures.navevent
+        Dim Failed As String = ""
 
 
         ' Per ogni Linea di rilievi testati
@@ -106,11 +109,15 @@ Public Class frmExpCoda
             ' The last 4 characters are taken as the extension: "L001.nav" becomes "L001.cnv".
             CnvName = Strings.Left(CnvName, Len(CnvName) - 4) & ".cnv"
             ' Export in formato coda RDL
-            CreateCnvFile(CodaNav, CnvName)
+            If Not CreateCnvFile(CodaNav, CnvName) Then Failed &= vbCrLf & CnvName
 
         Next
 
-        System.Windows.Forms.MessageBox.Show("Export completed!")
+        If Failed = "" Then
+            System.Windows.Forms.MessageBox.Show("Export completed!")
+        Else
+            System.Windows.Forms.MessageBox.Show("These files could not be written:" & Failed, "Export to Coda", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
 
     End Sub
 

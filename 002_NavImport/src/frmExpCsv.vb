@@ -366,25 +366,26 @@ Public Class frmExpCsv
                             OutString = If(OutString = "", "", OutString & ",")
                             OutString = OutString & RawNav(i).RunlineName
                         ' The unsuffixed labels only exist when ExpProc is False; both spellings
-                        ' read the raw coordinates.
+                        ' read the raw coordinates. Numbers keep "." as the decimal mark, whatever
+                        ' the culture, so they never add columns.
                         Case "Easting", "Easting (Raw)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & RawNav(i).X
+                            OutString = OutString & RawNav(i).X.ToString(Globalization.CultureInfo.InvariantCulture)
                         Case "Northing", "Northing (Raw)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & RawNav(i).Y
+                            OutString = OutString & RawNav(i).Y.ToString(Globalization.CultureInfo.InvariantCulture)
                         Case "Elevation", "Elevation (Raw)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & RawNav(i).Z
+                            OutString = OutString & RawNav(i).Z.ToString(Globalization.CultureInfo.InvariantCulture)
                         Case "Easting (Processed)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & ProcNav(i).X
+                            OutString = OutString & ProcNav(i).X.ToString(Globalization.CultureInfo.InvariantCulture)
                         Case "Northing (Processed)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & ProcNav(i).Y
+                            OutString = OutString & ProcNav(i).Y.ToString(Globalization.CultureInfo.InvariantCulture)
                         Case "Elevation (Processed)"
                             OutString = If(OutString = "", "", OutString & ",")
-                            OutString = OutString & ProcNav(i).Z
+                            OutString = OutString & ProcNav(i).Z.ToString(Globalization.CultureInfo.InvariantCulture)
                     End Select
                 Next
                 'write to file the sentence and clear
@@ -401,7 +402,11 @@ Public Class frmExpCsv
     ''' </summary>
     Private Sub BgwExpCsv_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BgwExpCsv.RunWorkerCompleted
 
-        MessageBox.Show("Export Completed!")
+        If e.Error Is Nothing Then
+            MessageBox.Show("Export Completed!")
+        Else
+            MessageBox.Show(e.Error.Message, "Export to CSV", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
 
         BtClose.Enabled = True
         BtSave.Enabled = True

@@ -16,7 +16,7 @@ Public Class frmExportDGN
     Public colortablename As String
     ''' <summary>
     ''' Every step below drives this one COM instance. The worker's readiness check and the final
-    ''' Quit both go through it.
+    ''' Quit both go through it. After that Quit it is Nothing until the next Open starts another.
     ''' </summary>
     Public dgn As New MicroStationDGN.Application
     Public workspaces8 As String
@@ -88,6 +88,8 @@ Public Class frmExportDGN
         dgnseed += "\Bentley\WorkSpace\System\Seed\seed3d.dgn"
         Dim teststring As String = LbDgnFileName.Text
 
+        ' A finished export quits MicroStation, so the next Open starts a new instance.
+        If dgn Is Nothing Then dgn = New MicroStationDGN.Application
         ' Any open drawing is closed first and its path kept in storeDgn, so the export file
         ' becomes the active design file.
         If dgn.HasActiveDesignFile = True Then
@@ -117,16 +119,16 @@ Public Class frmExportDGN
             BtWriteDgn.Enabled = True
         End If
 
-        ' The fallback instances are local variables. The field dgn still refers to the first
-        ' instance, and that is what BtWriteDgn_Click checks.
+        ' A fallback instance replaces the field dgn, so BtWriteDgn_Click and the final Quit use
+        ' the instance that holds the file.
         Try
             dgn.OpenDesignFile(teststring, False, MicroStationDGN.MsdV7Action.msdV7ActionAskUser)
         Catch ex As NullReferenceException
-            Dim dgn2 As New MicroStationDGN.Application
-            dgn2.OpenDesignFile(teststring, False, MicroStationDGN.MsdV7Action.msdV7ActionAskUser)
+            dgn = New MicroStationDGN.Application
+            dgn.OpenDesignFile(teststring, False, MicroStationDGN.MsdV7Action.msdV7ActionAskUser)
         Catch ex As Exception
-            Dim dgn3 As New MicroStationDGN.Application
-            dgn3.OpenDesignFile(teststring, False, MicroStationDGN.MsdV7Action.msdV7ActionAskUser)
+            dgn = New MicroStationDGN.Application
+            dgn.OpenDesignFile(teststring, False, MicroStationDGN.MsdV7Action.msdV7ActionAskUser)
         End Try
 
         IsClosable = True
@@ -481,8 +483,8 @@ Public Class frmExportDGN
                     angle = 450 - navparam.angle
                 Else
                     ' At a line change the next point belongs to another line. The heading is then
-                    ' taken from the previous point to this one instead.
-                    If navData(co).line = navData(co + 1).line Then
+                    ' taken from the previous point to this one instead, except at the first record.
+                    If co = 0 OrElse navData(co).line = navData(co + 1).line Then
                         heading = calcheading(p1, p2)
                         angle = heading * 180 / Math.PI
                     Else
@@ -612,7 +614,7 @@ Public Class frmExportDGN
                     heading = (450 - navparam.angle) * Math.PI / 180
                     angle = 450 - navparam.angle
                 Else
-                    If navData(co).line = navData(co + 1).line Then
+                    If co = 0 OrElse navData(co).line = navData(co + 1).line Then
                         heading = calcheading(p1, p2)
                         angle = heading * 180 / Math.PI
                     Else
@@ -744,13 +746,19 @@ Public Class frmExportDGN
         Dim dgnp As Process = Process.GetProcessById(dgn.ProcessID)
         ShowWindow(dgnp.MainWindowHandle, SHOW_WINDOW.SW_FORCEMINIMIZE)
 
-        ' Completion forces the bar to 100%, whatever the last reported step was.
-        PgbDGN.Value = 1000
-        LbProgText.Text = "100.0%   Estimated time remaining: Completed"
+        ' Completion forces the bar to 100%, whatever the last reported step was; a worker that
+        ' threw is reported instead.
+        If e.Error Is Nothing Then
+            PgbDGN.Value = 1000
+            LbProgText.Text = "100.0%   Estimated time remaining: Completed"
+        Else
+            LbProgText.Text = "Export failed"
+        End If
 
         'exit dgn
         dgn.ActiveDesignFile.Close()
         dgn.Quit()
+        dgn = Nothing
 
         BtBrowseDgn.Enabled = True
         BtOpenDgn.Enabled = True
@@ -758,6 +766,7 @@ Public Class frmExportDGN
         BtOK.Enabled = True
 
         IsClosable = True
+        If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, "Export to DGN", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 

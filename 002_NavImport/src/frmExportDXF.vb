@@ -18,7 +18,7 @@ Public Class frmExportDXF
     Public npoints As Integer = 0
     ''' <summary>
     ''' Every worker adds its entities to this one document. It is written to file only after the
-    ''' last stage ends.
+    ''' last stage ends, and then replaced by an empty one for the next write.
     ''' </summary>
     Public dxf As New DxfDocument(netDxf.Header.DxfVersion.AutoCad2007)
     Private StartTime As DateTime
@@ -32,6 +32,8 @@ Public Class frmExportDXF
     Private IsClosable As Boolean
     Private Write3D As Boolean
     Private TotalProgress As Integer = 0
+    ''' <summary>The error of a stage or of the save; the export then ends without a file.</summary>
+    Private ExportError As Exception
 
     ''' <summary>
     ''' While a worker chain or the save is running, IsClosable is False and closing is refused.
@@ -681,8 +683,8 @@ Public Class frmExportDXF
             Else
                 ' At the last record of a survey line, the next record starts another line. So the
                 ' heading is taken from the previous record to this one, keeping the label aligned
-                ' with its own line.
-                If navData(i).RunlineName = navData(i + 1).RunlineName Then
+                ' with its own line. The first record has none before it and looks ahead.
+                If i = 0 OrElse navData(i).RunlineName = navData(i + 1).RunlineName Then
                     ' Labels are turned 90° from the track direction.
                     heading = EMath.AngleFit2pi(EMath.CalcHeading(A.X, A.Y, B.X, B.Y) - (Math.PI / 2), True)
                     bearing = EMath.RadDeg(heading)
@@ -1161,23 +1163,47 @@ Public Class frmExportDXF
 
             ' The save runs on a task, but Wait blocks the UI thread until it ends, so the form
             ' does not repaint while the file is written. The path is read from the label set by
-            ' the browse dialog.
+            ' the browse dialog. A stage that failed leaves nothing to save.
             Dim makedxftask As New System.Threading.Tasks.Task(Sub()
                                                                    ' The False argument writes a text DXF, not a binary
                                                                    ' one.
                                                                    Me.dxf.Save(Me.LbDgnFileName.Text, False)
                                                                End Sub)
-            makedxftask.Start()
-            makedxftask.Wait()
+            If ExportError Is Nothing Then
+                makedxftask.Start()
+                Try
+                    makedxftask.Wait()
+                Catch ex As AggregateException
+                    ExportError = ex.InnerException
+                End Try
+            End If
 
-            PgbDXF.Value = 100
-            Me.LbProgText.Text = "100%   Estimated time remaining: Completed"
+            If ExportError Is Nothing Then
+                PgbDXF.Value = 100
+                Me.LbProgText.Text = "100%   Estimated time remaining: Completed"
+                Me.BtOK.Enabled = True
+            Else
+                Me.LbProgText.Text = "Export failed"
+            End If
+
+            ' The next write starts a new drawing with the same settings, so this export's
+            ' entities are not written again.
+            Dim settings As Header.HeaderVariables = Me.dxf.DrawingVariables
+            Me.dxf = New DxfDocument(netDxf.Header.DxfVersion.AutoCad2007)
+            Me.dxf.DrawingVariables.InsUnits = settings.InsUnits
+            Me.dxf.DrawingVariables.LastSavedBy = settings.LastSavedBy
+            Me.dxf.DrawingVariables.TdCreate = settings.TdCreate
+            Me.dxf.DrawingVariables.AUprec = settings.AUprec
+            Me.dxf.DrawingVariables.LUprec = settings.LUprec
 
             Me.BtBrowseDxf.Enabled = True
             Me.BtWrite2D.Enabled = True
             Me.BtWrite3D.Enabled = True
-            Me.BtOK.Enabled = True
             IsClosable = True
+            If ExportError IsNot Nothing Then
+                MessageBox.Show(ExportError.Message, "Export to DXF", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ExportError = Nothing
+            End If
         End If
     End Sub
 
@@ -1188,6 +1214,7 @@ Public Class frmExportDXF
     ''' before the next one starts.
     ''' </summary>
     Private Sub BgwExpDxfLines_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwExpDxfLines.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExportError = e.Error : UpdateProgressBar(False) : Exit Sub
         Me.ProgressLines = 100
         If navparam.labelenabled = True Then
             UpdateProgressBar(True)
@@ -1202,6 +1229,7 @@ Public Class frmExportDXF
     End Sub
 
     Private Sub BgwExpDxfLabels_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwExpDxfLabels.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExportError = e.Error : UpdateProgressBar(False) : Exit Sub
         Me.ProgressLabels = 100
         If navparam.simbenabled Then
             UpdateProgressBar(True)
@@ -1212,6 +1240,7 @@ Public Class frmExportDXF
     End Sub
 
     Private Sub BgwExpDxfMarks_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwExpDxfMarks.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExportError = e.Error : UpdateProgressBar(False) : Exit Sub
         Me.ProgressMarks = 100
         ' Marks is always the last stage, so its completion always writes the file.
         UpdateProgressBar(False)

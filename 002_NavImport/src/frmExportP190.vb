@@ -140,7 +140,7 @@ Public Class frmExportP190
         LbExpFolderName.Text = path
 
         '---- Set the default values for the position code and exported position.
-        CbPosCode.SelectedItem = 0
+        CbPosCode.SelectedIndex = 0
 
         OutputFolder = path
 
@@ -245,6 +245,12 @@ Public Class frmExportP190
     Private Sub BtExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtExport.Click
 
         Dim LineLeftCut As Integer
+
+        ' The active position and vertical datum lists are filled by the header definition.
+        If Not IsHdrDef Then
+            MessageBox.Show("Please define the header before the export.")
+            Exit Sub
+        End If
 
         '---- Position Code and Description.
         Select Case CbPosCode.SelectedIndex

@@ -261,7 +261,8 @@ Public Class frmMain
         End If
         'Buttondis and Pictures setting
         TBin.Enabled = False
-        BTparse.Enabled = True
+        ' A cancelled first choice leaves no path to parse.
+        BTparse.Enabled = TBin.Text <> ""
         IsNavParsed = False
         Lpoints.Text = "---"
         Ltrack.Text = "---"
@@ -527,6 +528,7 @@ Public Class frmMain
                 Dim strsplit As String = "0,1,2,3,4,5,6"
                 Do Until strsplit = "" Or objReader.EndOfStream
                     strsplit = objReader.ReadLine()
+                    If strsplit = "" Then Exit Do
 
                     'Parse string
                     Dim parseErr As Boolean = nav_parseInputString(rowStrings, strsplit, parsemod.delimiter, parsemod.NAME, error_points)
@@ -541,11 +543,10 @@ Public Class frmMain
                             ' the physical line number only within the first file.
                             ErrText = ErrText & "Error at line: " & (npoints + 1)
                             MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            PB1.Image = My.Resources.statusfalse
-                            Timer1.Stop()
+                            IsNavParsed = False
                             ' Exit Sub still runs the Finally below, so the reader is disposed.
                             ' The final trim and the copy to navsmooth at the end of the sub are
-                            ' skipped.
+                            ' skipped, so the track is marked as not parsed.
                             Exit Sub
                         End If
                         If rowStrings(parsemod.Y) = "" Then
@@ -553,8 +554,7 @@ Public Class frmMain
                             ErrText = ErrText & files(n) & vbCrLf
                             ErrText = ErrText & "Error at line: " & (npoints + 1)
                             MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            PB1.Image = My.Resources.statusfalse
-                            Timer1.Stop()
+                            IsNavParsed = False
                             Exit Sub
                         End If
 
@@ -678,8 +678,7 @@ Public Class frmMain
                         ErrText = ErrText & files(n) & vbCrLf
                         ErrText = ErrText & "Error at line: " & (npoints + 1)
                         MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        PB1.Image = My.Resources.statusfalse
-                        Timer1.Stop()
+                        IsNavParsed = False
                         Exit Sub
                     End If
                     npoints += 1
@@ -732,23 +731,29 @@ Public Class frmMain
 
 
         Timer1.Stop()
+        ' A worker that threw left a partial track.
+        If e.Error IsNot Nothing Then IsNavParsed = False
 
         Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 
+        BTparse.Enabled = True
         If IsNavParsed = True Then
             '
             PB1.Image = My.Resources.statustrue
             BTsmooth.Enabled = True
             BTreset.Enabled = True
-            BTparse.Enabled = True
             'ENABLES NAVVIEW BUTTONS
             NavView.TsZoomIn.Enabled = True
             NavView.TsZoomOut.Enabled = True
             NavView.TsFitView.Enabled = True
             NavView.TsRedraw.Enabled = True
             NavView.TsPanView.Enabled = True
+        Else
+            PB1.Image = My.Resources.statusfalse
+            BTsmooth.Enabled = False
+            BTreset.Enabled = False
         End If
 
         If IsNavParsed = True And IsPlotSetted = True Then
@@ -803,6 +808,7 @@ Public Class frmMain
                 Dim bufferstr As String = "123456789|123456789|123456789|123456789|123456789|123456789|123456789|1234567890"
                 Do Until bufferstr = "" Or objReader.EndOfStream
                     bufferstr = objReader.ReadLine()
+                    If bufferstr = "" Then Exit Do
 
                     'Riconoscere l'Header
                     'Memorizzare i nomi dei file nella variabile "line_name"
@@ -996,17 +1002,19 @@ Public Class frmMain
     Private Sub BgwUkooa_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwUkooa.RunWorkerCompleted
 
         Timer1.Stop()
+        ' A worker that threw left a partial track.
+        If e.Error IsNot Nothing Then IsNavParsed = False
 
         Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 
+        BTparse.Enabled = True
         If IsNavParsed Then
 
             PB1.Image = My.Resources.statustrue
             BTsmooth.Enabled = True
             BTreset.Enabled = True
-            BTparse.Enabled = True
             'ENABLES NAVVIEW BUTTONS
             NavView.TsZoomIn.Enabled = True
             NavView.TsZoomOut.Enabled = True
@@ -1014,6 +1022,10 @@ Public Class frmMain
             NavView.TsRedraw.Enabled = True
             NavView.TsPanView.Enabled = True
 
+        Else
+            PB1.Image = My.Resources.statusfalse
+            BTsmooth.Enabled = False
+            BTreset.Enabled = False
         End If
 
         If IsNavParsed = True And IsPlotSetted = True Then
@@ -1155,21 +1167,27 @@ Public Class frmMain
 
     Private Sub BgwDavEvent_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwDavEvent.RunWorkerCompleted
         Timer1.Stop()
+        ' A worker that threw left a partial track.
+        If e.Error IsNot Nothing Then IsNavParsed = False
         Lpoints.Text = npoints + 1
         Ltrack.Text = ntrack
         Lfiles.Text = nfiles
 
+        BTparse.Enabled = True
         If IsNavParsed Then
             PB1.Image = My.Resources.statustrue
             BTsmooth.Enabled = True
             BTreset.Enabled = True
-            BTparse.Enabled = True
             'ENABLES NAVVIEW BUTTONS
             NavView.TsZoomIn.Enabled = True
             NavView.TsZoomOut.Enabled = True
             NavView.TsFitView.Enabled = True
             NavView.TsRedraw.Enabled = True
             NavView.TsPanView.Enabled = True
+        Else
+            PB1.Image = My.Resources.statusfalse
+            BTsmooth.Enabled = False
+            BTreset.Enabled = False
         End If
 
         If IsNavParsed = True And IsPlotSetted = True Then

@@ -450,6 +450,8 @@ Public Class frmParse
         Else
             'disabling timeformat button 
             TimeExample.Text = "Not Available"
+            ' No date column: no time is read, so OK asks "No TIME selected" instead.
+            NavFormat.TIME1 = 99
             BTdatetime.Enabled = False
         End If
 

@@ -12,8 +12,9 @@ Public Class frmSmooth
     Public progpoint As Integer = 0
     Public progperc As Integer = 0
     ''' <summary>
-    ''' Steps already finished by earlier filters in the same run. It is added to the point index so
-    ''' the bar carries on from where the previous filter stopped instead of starting again at 0.
+    ''' Steps already finished by earlier filters (and smoothing passes) in the same run. It is added
+    ''' to the point index so the bar carries on from where the previous step stopped instead of
+    ''' starting again at 0.
     ''' </summary>
     Public stepprog As Integer = 0
     Public navpoints As Integer = frmMain.npoints
@@ -90,6 +91,11 @@ Public Class frmSmooth
     End Sub
 
     Private Sub BTapply_Click(sender As Object, e As EventArgs) Handles BTapply.Click
+        If BGWfilters.IsBusy Then Exit Sub
+        ' Each Apply filters the input afresh with the filters now selected.
+        For i = 0 To navpoints
+            proc(i) = raw(i)
+        Next
         totalprog = 0
         stepprog = 0
         progperc = 0
@@ -219,7 +225,7 @@ Public Class frmSmooth
                             proc(progpoint).X = raw(progpoint).X
                         Else
 
-                            proc(progpoint).X = pntdiffP(0) - linetrend
+                            proc(progpoint).X = pntdiffP(0) + linetrend
                         End If
 
                         For ja = 0 To range
@@ -237,14 +243,16 @@ Public Class frmSmooth
                         If raw(progpoint).Y > pntdiffP(0) + pntLolimY And raw(progpoint).Y < pntdiffP(0) + pntUplimY Then
                             proc(progpoint).Y = raw(progpoint).Y
                         Else
-                            proc(progpoint).Y = pntdiffP(0) - linetrend
+                            proc(progpoint).Y = pntdiffP(0) + linetrend
                         End If
                     ElseIf j >= (pntRange - range) Then
+                        ' The backward window runs back from the previous point, so its trend is
+                        ' negated to give the step forward.
                         For ja = 0 To range
                             pntBegin = lastpoint + j - 1 - ja
                             pntdiffN(ja) = raw(pntBegin).X
                         Next
-                        linetrend = trend(pntdiffN, range)
+                        linetrend = -trend(pntdiffN, range)
 
                         If linetrend >= 0 Then
                             pntLolimX = Math.Abs(linetrend) - Math.Abs(linetrend) * tollerance
@@ -257,14 +265,14 @@ Public Class frmSmooth
                         If raw(progpoint).X > pntdiffN(0) + pntLolimX And raw(progpoint).X < pntdiffN(0) + pntUplimX Then
                             proc(progpoint).X = raw(progpoint).X
                         Else
-                            proc(progpoint).X = pntdiffN(0) - linetrend
+                            proc(progpoint).X = pntdiffN(0) + linetrend
                         End If
 
                         For ja = 0 To range
                             pntBegin = lastpoint + j - 1 - ja
                             pntdiffN(ja) = raw(pntBegin).Y
                         Next
-                        linetrend = trend(pntdiffN, range)
+                        linetrend = -trend(pntdiffN, range)
 
                         If linetrend >= 0 Then
                             pntLolimY = Math.Abs(linetrend) - Math.Abs(linetrend) * tollerance
@@ -276,7 +284,7 @@ Public Class frmSmooth
                         If raw(progpoint).Y > pntdiffN(0) + pntLolimY And raw(progpoint).Y < pntdiffN(0) + pntUplimY Then
                             proc(progpoint).Y = raw(progpoint).Y
                         Else
-                            proc(progpoint).Y = pntdiffN(0) - linetrend
+                            proc(progpoint).Y = pntdiffN(0) + linetrend
                         End If
                     Else
                         ' Between the ends both windows are built. The point is kept if its step
@@ -293,7 +301,7 @@ Public Class frmSmooth
                         Next
 
                         pntX0 = trend(pntdiffP, range)
-                        pntX1 = trend(pntdiffN, range)
+                        pntX1 = -trend(pntdiffN, range)
                         If pntX0 >= 0 Then
                             pntLolimX = Math.Abs(pntX0) - Math.Abs(pntX0) * tollerance
                             pntUplimX = Math.Abs(pntX0) + Math.Abs(pntX0) * tollerance
@@ -316,7 +324,7 @@ Public Class frmSmooth
                         ElseIf raw(progpoint).X >= pntdiffN(0) + pntLolimY And raw(progpoint).X <= pntdiffN(0) + pntUplimY Then
                             proc(progpoint).X = raw(progpoint).X
                         Else
-                            proc(progpoint).X = (pntdiffP(1) - pntX0 + (pntdiffN(1) - pntX1)) / 2
+                            proc(progpoint).X = (pntdiffP(0) + pntX0 + (pntdiffN(0) + pntX1)) / 2
                         End If
                         For ja = 0 To range
                             pntBegin = lastpoint + j - 1 + ja
@@ -329,7 +337,7 @@ Public Class frmSmooth
                         Next
 
                         pntY0 = trend(pntdiffP, range)
-                        pntY1 = trend(pntdiffN, range)
+                        pntY1 = -trend(pntdiffN, range)
                         ' In this branch pntLolimX/pntUplimX hold the forward-window band for Y.
                         If pntY0 >= 0 Then
                             pntLolimX = Math.Abs(pntY0) - Math.Abs(pntY0) * tollerance
@@ -351,7 +359,7 @@ Public Class frmSmooth
                         ElseIf raw(progpoint).Y >= pntdiffN(0) + pntLolimY And raw(progpoint).Y <= pntdiffN(0) + pntUplimY Then
                             proc(progpoint).Y = raw(progpoint).Y
                         Else
-                            proc(progpoint).Y = (pntdiffP(1) - pntY0 + (pntdiffN(1) - pntY1)) / 2
+                            proc(progpoint).Y = (pntdiffP(0) + pntY0 + (pntdiffN(0) + pntY1)) / 2
                         End If
                     End If
                 Next
@@ -366,8 +374,7 @@ Public Class frmSmooth
     End Function
 
     ''' <summary>
-    ''' Same scheme as despikeXY, applied to Z alone. Differences: the edge replacements use element
-    ''' 1 of the window instead of element 0, and all comparisons are inclusive.
+    ''' Same scheme as despikeXY, applied to Z alone. Difference: all comparisons are inclusive.
     ''' </summary>
     Public Function despikeZ(ByVal raw() As navevent, ByRef proc() As navevent, _
                         ByVal tollerance As Double, ByVal range As Integer, ByVal navpoints As Integer) As Boolean
@@ -412,7 +419,7 @@ Public Class frmSmooth
                             proc(progpoint).Z = raw(progpoint).Z
                         Else
 
-                            proc(progpoint).Z = pntdiffP(1) - linetrend
+                            proc(progpoint).Z = pntdiffP(0) + linetrend
                         End If
 
                     ElseIf j >= (pntRange - range) Then
@@ -420,7 +427,7 @@ Public Class frmSmooth
                             pntBegin = lastpoint + j - 1 - ja
                             pntdiffN(ja) = raw(pntBegin).Z
                         Next
-                        linetrend = trend(pntdiffN, range)
+                        linetrend = -trend(pntdiffN, range)
                         If linetrend >= 0 Then
                             pntLolimZ = Math.Abs(linetrend) - Math.Abs(linetrend) * tollerance
                             pntUplimZ = Math.Abs(linetrend) + Math.Abs(linetrend) * tollerance
@@ -432,7 +439,7 @@ Public Class frmSmooth
                         If raw(progpoint).Z >= pntdiffN(0) + pntLolimZ And raw(progpoint).Z <= pntdiffN(0) + pntUplimZ Then
                             proc(progpoint).Z = raw(progpoint).Z
                         Else
-                            proc(progpoint).Z = pntdiffN(1) - linetrend
+                            proc(progpoint).Z = pntdiffN(0) + linetrend
                         End If
 
                     Else
@@ -447,7 +454,7 @@ Public Class frmSmooth
                         Next
 
                         pntZ0 = trend(pntdiffP, range)
-                        pntZ1 = trend(pntdiffN, range)
+                        pntZ1 = -trend(pntdiffN, range)
                         If pntZ0 >= 0 Then
                             pntLolimZ = Math.Abs(pntZ0) - Math.Abs(pntZ0) * tollerance
                             pntUplimZ = Math.Abs(pntZ0) + Math.Abs(pntZ0) * tollerance
@@ -468,7 +475,7 @@ Public Class frmSmooth
                         ElseIf raw(progpoint).Z >= pntdiffN(0) + pntLolimZ1 And raw(progpoint).Z <= pntdiffN(0) + pntUplimZ1 Then
                             proc(progpoint).Z = raw(progpoint).Z
                         Else
-                            proc(progpoint).Z = (pntdiffP(1) - pntZ0 + (pntdiffN(1) - pntZ1)) / 2
+                            proc(progpoint).Z = (pntdiffP(0) + pntZ0 + (pntdiffN(0) + pntZ1)) / 2
                         End If
                     End If
                 Next
@@ -509,10 +516,10 @@ Public Class frmSmooth
                     ' never written.
                     For i = 0 To start - 1
                         progpoint = i + lastpoint
-                        Dim proprc As Integer = CInt(Math.Ceiling((progpoint + stepprog) / totalprog * 100))
+                        Dim proprc As Integer = CInt(Math.Ceiling((i + stepprog) / totalprog * 100))
                         If proprc - progperc = 1 Then
                             ' Keeps the value within the bar's 0..100 range. Here stepprog grows
-                            ' by navpoints for every line and every iteration.
+                            ' by the line's steps for every line and every iteration.
                             If proprc > 100 Then proprc = 100
                             progperc = proprc
                             BGWfilters.ReportProgress(progperc)
@@ -559,7 +566,7 @@ Public Class frmSmooth
                             tmpP(progpoint).Y = avg(diffpY, range * 2)
                         End If
                     Next
-                    stepprog = stepprog + navpoints
+                    stepprog = stepprog + start
 
                     ' The whole array is copied after each pass so the next pass reads this pass's
                     ' results.
@@ -598,7 +605,7 @@ Public Class frmSmooth
                 For h = 1 To iteration
                     For i = 0 To start - 1
                         progpoint = i + lastpoint
-                        Dim proprc As Integer = CInt(Math.Ceiling((progpoint + stepprog) / totalprog * 100))
+                        Dim proprc As Integer = CInt(Math.Ceiling((i + stepprog) / totalprog * 100))
                         If proprc - progperc = 1 Then
                             If proprc > 100 Then proprc = 100
                             progperc = proprc
@@ -632,7 +639,7 @@ Public Class frmSmooth
                         End If
 
                     Next
-                    stepprog = stepprog + navpoints
+                    stepprog = stepprog + start
                     For i = 0 To navpoints
                         proc(i) = tmpP(i)
                     Next

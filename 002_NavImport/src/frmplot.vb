@@ -58,6 +58,11 @@ Public Class frmplot
         If dlg.FilterIndex = 1 Then
             LoadConfX(Fname, TempParam, ColTbl)
             UpdateForm(TempParam)
+            ' A colour index that did not change raises no ValueChanged, so the swatches are
+            ' refreshed from the loaded table by hand.
+            PBtrack.BackColor = ColTbl(NTcolor.Value)
+            PBlabels.BackColor = ColTbl(NLcolor.Value)
+            PBsimb.BackColor = ColTbl(NScolor.Value)
             Exit Sub
         End If
         ' The old format is positional, one value per line, in exactly the order BTsave_Click

@@ -81,10 +81,9 @@ Module functions
     Public Function parsetbl(ByVal tblname As String, ByRef arrRGB() As Color) As Boolean
         Dim ncnt As Integer
 
-        ' File.Open with only a mode asks for read-write access with no sharing, so a read-only
-        ' table or one open elsewhere throws, as does a missing file. Nothing is caught, so the
-        ' function returns True or throws.
-        Using BR As New BinaryReader(File.Open(tblname, FileMode.Open))
+        ' The table is only read, so a read-only one loads too. A missing file throws. Nothing is
+        ' caught, so the function returns True or throws.
+        Using BR As New BinaryReader(File.OpenRead(tblname))
             'valore nullo RGB = 000 = Nero trasparente
             arrRGB(255) = Color.FromArgb(BR.ReadByte, BR.ReadByte, BR.ReadByte)
             ' The first triple in the file went to slot 255 above. The remaining 255 fill slots 0
@@ -382,6 +381,7 @@ Module functions
             For ncol = 0 To 15
                 Brush = New SolidBrush(arrRGB(nrig * 16 + ncol))
                 graph.FillRectangle(Brush, origin.X + ncol * (cell.X + 1), origin.Y + nrig * (cell.Y + 1), cell.X, cell.Y)
+                Brush.Dispose()
             Next
         Next
         Return True
@@ -694,7 +694,7 @@ Module functions
                         txtpnt.Y = pnt0.Y - shift
                         txtpnt.Z = pnt0.Z
                     Case 2 * Math.PI
-                        txtpnt.X = pnt0.X - shift
+                        txtpnt.X = pnt0.X + shift
                         txtpnt.Y = pnt0.Y
                         txtpnt.Z = pnt0.Z
                     Case Is < Math.PI / 2
@@ -737,7 +737,7 @@ Module functions
                         txtpnt.Y = pnt0.Y + shift
                         txtpnt.Z = pnt0.Z
                     Case 2 * Math.PI
-                        txtpnt.X = pnt0.X + shift
+                        txtpnt.X = pnt0.X - shift
                         txtpnt.Y = pnt0.Y
                         txtpnt.Z = pnt0.Z
                     Case Is < Math.PI / 2

@@ -19,6 +19,7 @@ Public Class Application
     Private ReadOnly LogLock As New Object
     Private LogPath As String
     Private DesignFileOpen As DesignFile
+    Private HasQuit As Boolean
 
     Public ReadOnly Property CadInputQueue As CadInputQueue
 
@@ -28,6 +29,8 @@ Public Class Application
 
     Public ReadOnly Property HasActiveDesignFile As Boolean
         Get
+            ' As with MicroStation once it has quit, a quit instance fails when asked for its file.
+            If HasQuit Then Throw New Runtime.InteropServices.COMException("The RPC server is unavailable.")
             Return DesignFileOpen IsNot Nothing
         End Get
     End Property
@@ -57,6 +60,7 @@ Public Class Application
 
     Public Sub Quit()
         Log("QUIT")
+        HasQuit = True
     End Sub
 
     Friend Sub Closed()

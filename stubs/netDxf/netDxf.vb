@@ -37,14 +37,6 @@ Public Enum DrawingUnits As Short
     Meters = 6
 End Enum
 
-Public Class HeaderVariables
-    Public Property InsUnits As DrawingUnits = DrawingUnits.Unitless
-    Public Property LastSavedBy As String = ""
-    Public Property TdCreate As Date = Date.Now
-    Public Property AUprec As Short = 0
-    Public Property LUprec As Short = 4
-End Class
-
 ''' <summary>A table of named records; adding a name already present keeps the first record.</summary>
 Public Class TableObjects(Of T As TableObject)
     Inherits List(Of T)
@@ -63,7 +55,7 @@ Public Class DxfDocument
     Private ReadOnly Entities As New List(Of EntityObject)
     Private ReadOnly EntityLock As New Object
 
-    Public ReadOnly Property DrawingVariables As New HeaderVariables
+    Public ReadOnly Property DrawingVariables As New Header.HeaderVariables
     Public ReadOnly Property Layers As New TableObjects(Of Layer)
     Public ReadOnly Property TextStyles As New TableObjects(Of TextStyle)
 
@@ -212,6 +204,14 @@ Friend Class DxfWriter
 End Class
 
 Namespace Header
+    Public Class HeaderVariables
+        Public Property InsUnits As DrawingUnits = DrawingUnits.Unitless
+        Public Property LastSavedBy As String = ""
+        Public Property TdCreate As Date = Date.Now
+        Public Property AUprec As Short = 0
+        Public Property LUprec As Short = 4
+    End Class
+
     Public Enum DxfVersion
         AutoCad2000
         AutoCad2004

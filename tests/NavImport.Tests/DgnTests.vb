@@ -7,8 +7,8 @@ Imports MicroStationDGN
 ''' </summary>
 Public Class DgnTests
 
-    Private Shared Function ExportDgn(plot As String) As String()
-        ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "d.csv"), 2, 10))
+    Private Shared Function ExportDgn(plot As String, Optional csv As String = Nothing) As String()
+        ParseTests.ParseCsv(If(csv, TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "d.csv"), 2, 10)))
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBTenable.Checked = True
                                                   p.CBTplot.Text = plot
@@ -17,6 +17,7 @@ Public Class DgnTests
                                                   p.CBSenable.Checked = True
                                                   p.CBSplot.Text = "Cross"
                                                   p.NSstep.Value = 4
+                                                  p.RBOauto.Checked = True
                                               End Sub)
         Dim f As frmMain = Ui.Main()
         Dim table As String = Path.Combine(TestData.NewFolder(), "survey.tbl")
@@ -24,6 +25,14 @@ Public Class DgnTests
         Ui.Run(Sub() f.colortablename = table)
         Ui.Post(Sub() f.BtExpDGN.PerformClick())
         Dim x As frmExportDGN = Ui.WaitForm(Of frmExportDGN)()
+        Dim log As String() = PlotInto(x)
+        Ui.Run(Sub() x.Close())
+        Ui.WaitFor(Function() Not x.Visible)
+        Return log
+    End Function
+
+    ''' <summary>Opens a new design file in the export dialog, plots into it and returns its log.</summary>
+    Private Shared Function PlotInto(x As frmExportDGN) As String()
         Dim target As String = Path.Combine(TestData.NewFolder(), "export.dgn")
         Ui.Run(Sub()
                    x.LbDgnFileName.Text = target
@@ -31,8 +40,7 @@ Public Class DgnTests
                    x.BtOpenDgn.PerformClick()
                    x.BtWriteDgn.PerformClick()
                End Sub)
-        Ui.WaitFor(Function() x.BtOK.Enabled)
-        Ui.Run(Sub() x.Close())
+        Ui.WaitFor(Function() x.IsClosable AndAlso x.BtOK.Enabled)
         Assert.True(IO.File.Exists(target))
         Return IO.File.ReadAllLines(target & ".log")
     End Function
@@ -54,6 +62,25 @@ Public Class DgnTests
         Assert.Equal({"5", "10", "15", "20"}, log.Where(Function(l) l.StartsWith("KEYIN ") AndAlso IsNumeric(l.Substring(6))).Select(Function(l) l.Substring(6)))
         Dim afterSymbols As String() = log.SkipWhile(Function(l) l <> "COMMAND PLACE LINE").ToArray()
         Assert.Equal(5 * 4, afterSymbols.Count(Function(l) l.StartsWith("POINT ")))
+        Assert.Equal({"CLOSE", "QUIT"}, log.Skip(log.Length - 2).Select(Function(l) l.Split(" "c)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub AFirstRecordOnItsOwnLineIsLabelledAndTheDialogExportsAgain()
+        ' Line L1 is fix 1 alone, then fixes 6 to 10 on L2 and 11 to 15 on L3.
+        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "first.csv"), 3, 5)
+        IO.File.WriteAllLines(csv, IO.File.ReadAllLines(csv).Where(Function(r, i) i = 0 OrElse i >= 5))
+        Dim f As frmMain = Ui.Main()
+        Dim log As String() = ExportDgn("Line", csv)
+        Assert.Equal({"10", "15"}, log.Where(Function(l) l.StartsWith("KEYIN ") AndAlso IsNumeric(l.Substring(6))).Select(Function(l) l.Substring(6)))
+        Assert.Equal(2 * 4, log.SkipWhile(Function(l) l <> "COMMAND PLACE LINE").Count(Function(l) l.StartsWith("POINT ")))
+        ' The finished export quit MicroStation; the next Open starts it again.
+        Ui.Post(Sub() f.BtExpDGN.PerformClick())
+        Dim x As frmExportDGN = Ui.WaitForm(Of frmExportDGN)()
+        PlotInto(x)
+        log = PlotInto(x)
+        Ui.Run(Sub() x.Close())
+        Assert.StartsWith("OPEN ", log(0))
         Assert.Equal({"CLOSE", "QUIT"}, log.Skip(log.Length - 2).Select(Function(l) l.Split(" "c)(0)))
     End Sub
 

@@ -13,7 +13,16 @@ Public Class DxfTests
     End Class
 
     Friend Shared Function Export(plot As String, symbols As String, write3D As Boolean) As String
-        ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "x.csv"), 2, 10))
+        Dim x As frmExportDXF = Open(plot, symbols)
+        Dim file As String = Path.Combine(TestData.NewFolder(), "track.dxf")
+        Write(x, file, write3D)
+        Ui.Run(Sub() x.Close())
+        Return file
+    End Function
+
+    ''' <summary>Parses the track and opens the DXF export on it, as the other exports are opened.</summary>
+    Private Shared Function Open(plot As String, symbols As String, Optional csv As String = Nothing) As frmExportDXF
+        ParseTests.ParseCsv(If(csv, TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "x.csv"), 2, 10)))
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBTplot.Text = plot
                                                   p.NTcolor.Value = 3
@@ -23,26 +32,30 @@ Public Class DxfTests
                                                   p.CBSplot.Text = symbols
                                                   p.NSstep.Value = 4
                                                   p.NScolor.Value = 2
+                                                  p.RBOauto.Checked = True
                                               End Sub)
         Dim f As frmMain = Ui.Main()
-        Dim file As String = Path.Combine(TestData.NewFolder(), "track.dxf")
-        Dim x As frmExportDXF = Ui.Run(Function()
-                                           Dim form As New frmExportDXF()
-                                           form.navData = f.navsmooth
-                                           form.navparam = f.navparam
-                                           form.npoints = f.npoints
-                                           form.UserColorTable = f.arrRGB
-                                           form.Show()
-                                           form.LbDgnFileName.Text = file
-                                           form.BtWrite2D.Enabled = True
-                                           form.BtWrite3D.Enabled = True
-                                           If write3D Then form.BtWrite3D.PerformClick() Else form.BtWrite2D.PerformClick()
-                                           Return form
-                                       End Function)
-        Ui.WaitFor(Function() x.BtOK.Enabled)
-        Ui.Run(Sub() x.Close())
-        Return file
+        Return Ui.Run(Function()
+                          Dim form As New frmExportDXF()
+                          form.navData = f.navsmooth
+                          form.navparam = f.navparam
+                          form.npoints = f.npoints
+                          form.UserColorTable = f.arrRGB
+                          form.Show()
+                          Return form
+                      End Function)
     End Function
+
+    ''' <summary>Presses a write button for the given file and, unless the save is to fail, waits for the end.</summary>
+    Private Shared Sub Write(x As frmExportDXF, file As String, write3D As Boolean, Optional failing As Boolean = False)
+        Ui.Run(Sub()
+                   x.LbDgnFileName.Text = file
+                   x.BtWrite2D.Enabled = True
+                   x.BtWrite3D.Enabled = True
+                   If write3D Then x.BtWrite3D.PerformClick() Else x.BtWrite2D.PerformClick()
+               End Sub)
+        If Not failing Then Ui.WaitFor(Function() x.BtOK.Enabled AndAlso x.BtWrite3D.Enabled)
+    End Sub
 
     Private Shared Function Entities(file As String) As List(Of Entity)
         Dim lines As String() = IO.File.ReadAllLines(file)
@@ -87,6 +100,28 @@ Public Class DxfTests
         Assert.Equal(10, strokes.Length)
         Assert.All(strokes, Sub(e) Assert.Equal(CStr(&HFF00), e.Codes(420)))
         Assert.Equal(10, strokes(0).Num(30), 6)
+    End Sub
+
+    <Fact>
+    Public Sub AFirstRecordOnItsOwnLineIsLabelledAndEachWriteHoldsOneDrawing()
+        ' Line L1 is fix 1 alone, then fixes 6 to 10 on L2 and 11 to 15 on L3.
+        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "first.csv"), 3, 5)
+        IO.File.WriteAllLines(csv, IO.File.ReadAllLines(csv).Where(Function(r, i) i = 0 OrElse i >= 5))
+        Dim x As frmExportDXF = Open("Line", "Cross", csv)
+        Dim first As String = Path.Combine(TestData.NewFolder(), "first.dxf")
+        Write(x, first, True)
+        Dim texts As String() = Entities(first).Where(Function(e) e.Type = "TEXT").Select(Function(e) e.Codes(1)).ToArray()
+        Assert.Equal({"10", "15"}, texts.Where(Function(t) IsNumeric(t)))
+        ' A second write from the same dialog holds the same drawing, not both.
+        Dim second As String = Path.Combine(TestData.NewFolder(), "second.dxf")
+        Write(x, second, True)
+        Assert.Equal(Entities(first).Select(Function(e) e.Type), Entities(second).Select(Function(e) e.Type))
+        ' A save that fails is reported, and the dialog can write and close again.
+        Write(x, Path.Combine(TestData.NewFolder(), "missing", "track.dxf"), True, failing:=True)
+        Assert.Equal("Export to DXF", Ui.AnswerMessageBox(DialogResult.OK))
+        Ui.WaitFor(Function() x.BtWrite3D.Enabled)
+        Ui.Run(Sub() x.Close())
+        Ui.WaitFor(Function() Not x.Visible)
     End Sub
 
     <Fact>

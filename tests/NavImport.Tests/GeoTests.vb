@@ -81,6 +81,12 @@ Public Class GeoTests
         Assert.Equal("1203000.00W", Formattings.FormatDMS(Deg(-120, -30), Formattings.DmsFormat.Extended, Formattings.DmsSign.Letter, 2, False))
         Assert.Equal("000100.00S", Formattings.FormatDMS(Deg(0, 0, -59.999), Formattings.DmsFormat.Extended, Formattings.DmsSign.Letter, 2, True))
         Assert.Equal(86400.5, Formattings.FormatPosixTime(New Date(1970, 1, 2, 0, 0, 0, 500)))
+        ' A southern or western angle takes its minutes and seconds away from the degrees.
+        Dim a As Double
+        CrsFiles.ParseDMS("-52:30:36", 0, a)
+        Assert.Equal(-52.51, RadDeg(a), 9)
+        CrsFiles.ParseDMS("-3°30.6", 4, a)
+        Assert.Equal(-3.51, RadDeg(a), 9)
     End Sub
 
     <Fact>
@@ -101,10 +107,19 @@ Public Class GeoTests
         Dim dir As String = TestData.NewFolder()
         Dim ell As New Ellipsoid(7022, "International 1924", 6378388, 297)
         Dim tm As ProjectionParam = ProjectionParam.SetTMerc(Deg(49), Deg(-2), 0.9996012717, 400000, -100000)
-        Dim pv As ConversionParameters = ConversionParameters.SetConversion(-87, -98, -121, Deg(0, 0, 1), Deg(0, 0, 2), Deg(0, 0, 3), 4.5, True)
-        Assert.True(SaveDatumX(Path.Combine(dir, "a.crsx"), ell, tm, pv))
+        Dim pv As ConversionParameters = ConversionParameters.SetConversion(-87.5, -98, -121, Deg(0, 0, 1), Deg(0, 0, 2), Deg(0, 0, 3), 4.5, True)
         Dim e2 As Ellipsoid = Nothing, p2 As ProjectionParam = Nothing, c2 As ConversionParameters = Nothing
-        Assert.True(LoadDatumX(Path.Combine(dir, "a.crsx"), e2, p2, c2))
+        ' Saved and loaded where the decimal mark is a comma.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.True(SaveDatumX(Path.Combine(dir, "a.crsx"), ell, tm, pv))
+            Assert.True(LoadDatumX(Path.Combine(dir, "a.crsx"), e2, p2, c2))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal(-87.5, c2.DeltaX)
+        Assert.Equal(-121, c2.DeltaZ)
         Assert.Equal({ell.ID, ell.SemiMayorAxis, ell.InvFlattening}, {CDbl(e2.ID), e2.SemiMayorAxis, e2.InvFlattening})
         Assert.Equal("TMerc", p2.Method)
         Assert.Equal(tm.LatOrigin, p2.LatOrigin, 12)

@@ -3,8 +3,8 @@ Imports System.Globalization
 ''' <summary>"Export to KML ...": the grid track converted to WGS 84 and written as KML.</summary>
 Public Class KmlTests
 
-    Private Shared Function ExportKml(Optional setCrs As Action(Of frmExportKml) = Nothing) As XDocument
-        ParseTests.ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "k.csv"), 3, 20))
+    Private Shared Function ExportKml(Optional setCrs As Action(Of frmExportKml) = Nothing, Optional csv As String = Nothing) As XDocument
+        ParseTests.ParseCsv(If(csv, TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "k.csv"), 3, 20)))
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBLenable.Checked = True
                                                   p.NLstep.Value = 10
@@ -12,20 +12,31 @@ Public Class KmlTests
                                                   p.NSstep.Value = 2
                                                   p.NTcolor.Value = 3
                                               End Sub)
-        Dim f As frmMain = Ui.Main()
-        Ui.Post(Sub() f.BtExportKml.PerformClick())
-        Dim k As frmExportKml = Ui.WaitForm(Of frmExportKml)()
+        Dim k As frmExportKml = OpenExport()
         If setCrs IsNot Nothing Then setCrs(k)
         Dim file As String = Path.Combine(TestData.NewFolder(), "track.kml")
+        Create(k, file)
+        Ui.Run(Sub() k.Close())
+        Ui.WaitFor(Function() Not k.Visible)
+        Return XDocument.Load(file)
+    End Function
+
+    ''' <summary>Opens "Export to KML ..." on the parsed track.</summary>
+    Private Shared Function OpenExport() As frmExportKml
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BtExportKml.PerformClick())
+        Return Ui.WaitForm(Of frmExportKml)()
+    End Function
+
+    ''' <summary>Presses "Create KML" for the given file and waits until the export has ended.</summary>
+    Private Shared Sub Create(k As frmExportKml, file As String)
         Ui.Run(Sub()
                    k.LbKmlFileName.Text = file
                    k.BtCreateKml.Enabled = True
                    k.BtCreateKml.PerformClick()
                End Sub)
-        Ui.WaitFor(Function() k.IsClosable AndAlso k.BtCreateKml.Enabled)
-        Ui.Run(Sub() k.Close())
-        Return XDocument.Load(file)
-    End Function
+        Ui.WaitFor(Function() k.IsClosable)
+    End Sub
 
     Private Shared Function FirstCoordinate(doc As XDocument) As Double()
         Dim text As String = doc.Descendants("LineString").First().Element("coordinates").Value
@@ -46,6 +57,25 @@ Public Class KmlTests
         Assert.Equal(Enumerable.Range(1, 30).Select(Function(i) CStr(i * 2)), fixes)
         ' Colours are aabbggrr: table entry 3 is red.
         Assert.Equal("FF0000FF", doc.Descendants("LineStyle").First().Element("color").Value)
+    End Sub
+
+    <Fact>
+    Public Sub SingleRecordLinesGetFoldersOfTheirOwnAndAFailedSaveIsReported()
+        ' Lines of 5, 1, 4 and 1 records.
+        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "single.csv"), 4, 5)
+        IO.File.WriteAllLines(csv, IO.File.ReadAllLines(csv).Where(Function(r, i) i <= 5 OrElse (i >= 10 AndAlso i <= 13) OrElse i = 15))
+        Dim doc As XDocument = ExportKml(csv:=csv)
+        Assert.Equal({"L1", "L2", "L3", "L4"}, doc.Descendants("Folder").Select(Function(e) e.Element("name").Value))
+        Assert.Equal({5, 1, 4, 1}, doc.Descendants("Folder").Select(Function(e) e.Descendants("LineString").Single().Element("coordinates").Value.Split(" "c).Length))
+
+        Dim k As frmExportKml = OpenExport()
+        Create(k, Path.Combine(TestData.NewFolder(), "missing", "track.kml"))
+        Assert.Equal("Export to KML", Ui.AnswerMessageBox(DialogResult.OK))
+        Ui.Run(Sub()
+                   Assert.Equal("Export failed", k.LbProgress.Text)
+                   Assert.True(k.BtCreateKml.Enabled)
+                   k.Close()
+               End Sub)
     End Sub
 
     <Fact>

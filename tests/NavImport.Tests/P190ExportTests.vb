@@ -17,14 +17,21 @@ Public Class P190ExportTests
         ReDim Preserve h.Ofts(1)
         h.Ofts(1) = New p190header.p190offset("GunStb", 1, True, 12.5, 270)
         h.SrvEll = New Ellipsoid(7022, "International 1924", 6378388, 297)
-        h.SrvPrj = ProjectionParam.SetTMerc(DegRad(49), DegRad(-2), 0.9996012717, 400000, -100000, "TM test")
-        h.SrvSft = ConversionParameters.SetConversion(-87, -98, -121, "ED50")
+        h.SrvPrj = ProjectionParam.SetTMerc(DegRad(49.5), DegRad(-2), 0.9996012717, 400000.5, -100000, "TM test")
+        h.SrvSft = ConversionParameters.SetConversion(-87.25, -98, -121, "ED50")
         h.UseSecondDatum = True
-        h.SrvPrctSft = ConversionParameters.SetConversion(1, 2, 3, DegRad(1 / 3600.0), 0, 0, 4, True, "PV")
+        h.SrvPrctSft = ConversionParameters.SetConversion(1.5, 2, 3, DegRad(1 / 3600.0), 0, 0, 4, True, "PV")
         Dim file As String = Path.Combine(TestData.NewFolder(), "header.xml")
-        Assert.True(SaveP190Header(h, file))
         Dim back As p190header = Nothing
-        Assert.True(LoadP190Header(back, file))
+        ' Saved and loaded where the decimal mark is a comma.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.True(SaveP190Header(h, file))
+            Assert.True(LoadP190Header(back, file))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Equal("North Sea", back.SrvArea)
         Assert.Equal(1.5D, back.GmtSft)
         Assert.Equal(h.SrvDate, back.SrvDate)
@@ -37,14 +44,83 @@ Public Class P190ExportTests
         Assert.Equal("TMerc", back.SrvPrj.Method)
         Assert.Equal(h.SrvPrj.LatOrigin, back.SrvPrj.LatOrigin, 12)
         Assert.Equal("TM test", back.SrvPrj.Name)
+        Assert.Equal(400000.5, back.SrvPrj.FalseEasting)
+        Assert.Equal(-87.25, back.SrvSft.DeltaX)
         Assert.Equal(-121, back.SrvSft.DeltaZ)
         Assert.Equal("PV7p", back.SrvPrctSft.ShortMethod)
+        Assert.Equal(1.5, back.SrvPrctSft.DeltaX)
         Assert.Equal(1, back.SrvPrctSft.RotationXsec, 9)
         Assert.Equal("PV", back.SrvPrctSft.DatumName)
     End Sub
 
+    ''' <summary>Shows the header definition for h, saved as file, and returns the dialog.</summary>
+    Private Shared Function OpenHeader(h As p190header, file As String) As frmDefineP190Header
+        Dim d As frmDefineP190Header = Nothing
+        Ui.Post(Sub()
+                    d = New frmDefineP190Header(h, file)
+                    d.ShowDialog()
+                End Sub)
+        Ui.WaitFor(Function() d IsNot Nothing AndAlso d.Visible)
+        Return d
+    End Function
+
+    <Fact>
+    Public Sub HeaderDialogEditsTheSelectedVesselAndAsksBeforeEditsAreLost()
+        Dim h As New p190header()
+        h.Vsls(0).AddSource("Gun 2")
+        ReDim Preserve h.Vsls(1)
+        h.Vsls(1) = New p190header.p190vessel("Tug")
+        ReDim Preserve h.Ofts(1)
+        h.Ofts(1) = New p190header.p190offset("TugAnt", 2, False, 1, 2)
+        Dim dir As String = TestData.NewFolder()
+        Dim file As String = Path.Combine(dir, "header.xml")
+        Assert.True(SaveP190Header(h, file))
+        Dim d As frmDefineP190Header = OpenHeader(h, file)
+        Ui.Run(Sub()
+                   Assert.Equal(file, d.HeaderFile)
+                   ' The source list is the selected vessel's.
+                   d.LstVsl.SelectedIndex = 1
+                   Assert.Equal({"Source 1"}, d.LstSrc.Items.Cast(Of String)())
+                   d.LstVsl.SelectedIndex = 0
+               End Sub)
+        ' Deleting vessel 1 keeps the tug's offset on the tug, now vessel 1.
+        Ui.Post(Sub() d.BtVslDel.PerformClick())
+        Ui.AnswerMessageBox(DialogResult.Yes)
+        Ui.Run(Sub()
+                   Assert.Equal({"Tug"}, d.HeaderDefinition.Vsls.Select(Function(v) v.VesselName))
+                   Assert.Equal(1, d.HeaderDefinition.Ofts(1).VesselID)
+               End Sub)
+        ' The only vessel stays; the offsets can all go.
+        Ui.Post(Sub() d.BtVslDel.PerformClick())
+        Ui.Run(Sub() Assert.False(Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")))
+        For i As Integer = 1 To 2
+            Ui.Post(Sub() d.BtOftDel.PerformClick())
+            Ui.AnswerMessageBox(DialogResult.Yes)
+        Next
+        Ui.Run(Sub() Assert.Equal(0, d.LstOffset.Items.Count))
+        ' New asks before the edits are lost, and so does Open for an edited header without a file.
+        Ui.Post(Sub() d.TsmNewHeader.PerformClick())
+        Ui.AnswerMessageBox(DialogResult.No)
+        Ui.Run(Sub() d.TbH0100.Text = "Edited area")
+        Ui.Post(Sub() d.TsmOpenHeader.PerformClick())
+        Ui.AnswerMessageBox(DialogResult.No)
+        Ui.AnswerFileDialog()
+        ' Saved through the dialog, the header belongs to its file.
+        Dim copy As String = Path.Combine(dir, "copy.xml")
+        Ui.Post(Sub() d.TsmSaveHeader.PerformClick())
+        Ui.AnswerFileDialog(copy)
+        Ui.Run(Sub()
+                   Assert.Equal(copy, d.HeaderFile)
+                   Assert.DoesNotContain("*", d.Text)
+                   d.BtCancel.PerformClick()
+               End Sub)
+        Dim saved As p190header = Nothing
+        Assert.True(LoadP190Header(saved, copy))
+        Assert.Equal("Edited area", saved.SrvArea)
+    End Sub
+
     ''' <summary>Opens the export screen on the track parsed from one file, and its header definition.</summary>
-    Private Shared Function OpenExport(ByRef h As frmDefineP190Header) As frmExportP190
+    Private Shared Function OpenExport(ByRef h As frmDefineP190Header, Optional defineHeader As Boolean = True) As frmExportP190
         Dim f As frmMain = Ui.Main()
         Dim x As frmExportP190 = Ui.Run(Function()
                                             Dim ranges(0) As NavRange
@@ -54,6 +130,7 @@ Public Class P190ExportTests
                                             form.Show()
                                             Return form
                                         End Function)
+        If Not defineHeader Then Return x
         Ui.Post(Sub() x.BtDefineHead.PerformClick())
         h = Ui.WaitForm(Of frmDefineP190Header)()
         Return x
@@ -72,8 +149,14 @@ Public Class P190ExportTests
         ParseTests.ParseCsv(csv)
         Dim f As frmMain = Ui.Main()
         Dim h As frmDefineP190Header = Nothing
-        Dim x As frmExportP190 = OpenExport(h)
+        Dim x As frmExportP190 = OpenExport(h, defineHeader:=False)
         Assert.Equal(Path.ChangeExtension(csv, ".190"), Ui.Run(Function() x.LbExpFileName.Text))
+        ' Export before the header is defined writes nothing.
+        Dim early As String = Path.Combine(TestData.NewFolder(), "early.p190")
+        Export(x, early)
+        Assert.False(IO.File.Exists(early))
+        Ui.Post(Sub() x.BtDefineHead.PerformClick())
+        h = Ui.WaitForm(Of frmDefineP190Header)()
         Ui.Post(Sub() h.BtVslRen.PerformClick())
         Dim name As dlgVessels = Ui.WaitForm(Of dlgVessels)()
         Ui.Run(Sub()

@@ -3,8 +3,11 @@ Imports System.Globalization
 ''' <summary>Choosing and parsing the input: delimited text and UKOOA P1/90, and the rules they use.</summary>
 Public Class ParseTests
 
-    ''' <summary>Parses files through "Parse input file" and the dialogs it opens, as a user does.</summary>
-    Friend Shared Sub ParseCsv(input As String, Optional directoryExt As String = Nothing, Optional nameColumn As Boolean = True)
+    ''' <summary>
+    ''' Parses files through "Parse input file" and the dialogs it opens, as a user does. With
+    ''' parseError the "PARSE ERROR" message the run ends with is answered.
+    ''' </summary>
+    Friend Shared Sub ParseCsv(input As String, Optional directoryExt As String = Nothing, Optional nameColumn As Boolean = True, Optional parseError As Boolean = False)
         Dim f As frmMain = Ui.Main()
         Ui.Run(Sub()
                    If directoryExt Is Nothing Then
@@ -44,6 +47,7 @@ Public Class ParseTests
             Ui.Post(Sub() p.BTok.PerformClick())
             Ui.AnswerMessageBox(DialogResult.Yes)
         End If
+        If parseError Then Assert.Equal("PARSE ERROR", Ui.AnswerMessageBox(DialogResult.OK))
         Ui.WaitFor(Function() Not p.Visible AndAlso Not f.BGW2.IsBusy AndAlso f.BTparse.Enabled AndAlso f.Lpoints.Text <> "---")
     End Sub
 
@@ -69,6 +73,8 @@ Public Class ParseTests
     <Fact>
     Public Sub DelimitedFileParsesWithItsLinesPointsAndTimes()
         Dim file As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "track.csv"), 3, 20)
+        ' A trailing empty line ends the file.
+        IO.File.AppendAllText(file, Environment.NewLine)
         ParseCsv(file)
         Dim f As frmMain = Ui.Main()
         Ui.Run(Sub()
@@ -114,6 +120,7 @@ Public Class ParseTests
         For i As Integer = 0 To 7
             lines.Add(TestData.P190Record(If(i < 2, "L1", "L2"), 101 + i, 500000 + i * 10, 5761038.2, 12.5, TestData.Start.AddMinutes(i)))
         Next
+        lines.Add("")
         IO.File.WriteAllLines(file, lines)
         ParseP190(file, True)
         Dim f As frmMain = Ui.Main()
@@ -128,6 +135,46 @@ Public Class ParseTests
                    Assert.Equal(108, f.navinput(7).fix)
                    Assert.Equal(TestData.Start.AddMinutes(7), f.navinput(7).time)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedParseLeavesNoTrackToSmoothPreviewOrExport()
+        Dim f As frmMain = Ui.Main()
+        Dim failed = Sub()
+                         Ui.Run(Sub()
+                                    Assert.False(f.IsNavParsed)
+                                    Assert.False(f.BTsmooth.Enabled OrElse f.BTreset.Enabled OrElse f.BTview.Enabled OrElse f.BtExpDGN.Enabled OrElse f.BtExportKml.Enabled)
+                                    Assert.Equal(Global.NavImport.My.Resources.statusfalse.GetPixel(8, 8), DirectCast(f.PB1.Image, Bitmap).GetPixel(8, 8))
+                                End Sub)
+                     End Sub
+        PlotAndSmoothTests.SetPlotPreferences()
+        ' A directory whose second file has a line without Y, after a track was parsed.
+        ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "good.csv"), 1, 10))
+        Dim dir As String = TestData.NewFolder()
+        TestData.WriteCsv(Path.Combine(dir, "A1.csv"), 1, 10)
+        Dim bad As String() = IO.File.ReadAllLines(TestData.WriteCsv(Path.Combine(dir, "B2.csv"), 1, 10, 11))
+        bad(9) = bad(9).Replace(",5761038.213,", ",,")
+        IO.File.WriteAllLines(Path.Combine(dir, "B2.csv"), bad)
+        ParseCsv(dir, "*.csv", parseError:=True)
+        failed()
+        ' A letter inside a number ends the worker without a message.
+        ParseCsv(TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "good.csv"), 1, 10))
+        Dim file As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "letter.csv"), 1, 10)
+        IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("500050.000", "5000x0.000"))
+        ParseCsv(file)
+        failed()
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheFirstInputChoiceLeavesNothingToParse()
+        Dim f As frmMain = Ui.Main()
+        Ui.Run(Sub()
+                   f.RB1.Checked = True
+                   f.TBin.Text = ""
+               End Sub)
+        Ui.Post(Sub() f.BTin.PerformClick())
+        Ui.AnswerFileDialog()
+        Ui.Run(Sub() Assert.False(f.BTparse.Enabled))
     End Sub
 
     <Fact>

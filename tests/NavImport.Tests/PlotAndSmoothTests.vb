@@ -115,11 +115,50 @@ Public Class PlotAndSmoothTests
         Ui.Run(Sub()
                    Assert.True(f.filterOK)
                    Assert.Equal(5761088.213, f.navinput(10).Y, 3)
-                   Assert.True(f.navsmooth(10).Y < 5761088.213 - 1, "spike kept: " & f.navsmooth(10).Y)
+                   Assert.Equal(5761038.213, f.navsmooth(10).Y, 3)
                    Assert.Equal(f.navinput(3).Y, f.navsmooth(3).Y, 3)
                    f.BTreset.PerformClick()
                    Assert.False(f.filterOK)
                    Assert.Equal(5761088.213, f.navsmooth(10).Y, 3)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DespikeExtrapolatesAlongTheLineAtBothEndsAndEachApplyStartsFromTheInput()
+        ' 20 points 10 m apart eastwards: X spike at point 2, a 3 m step at point 17 that is no
+        ' spike, a depth spike at point 3.
+        Dim file As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "ends.csv"), 1, 20)
+        Dim rows As String() = IO.File.ReadAllLines(file)
+        rows(2) = rows(2).Replace("500020.000", "500070.000")
+        rows(17) = rows(17).Replace("500170.000", "500173.000")
+        rows(3) = rows(3).Replace(",10.0,", ",30.0,")
+        IO.File.WriteAllLines(file, rows)
+        ParseTests.ParseCsv(file)
+        Dim f As frmMain = Ui.Main()
+        Ui.Post(Sub() f.BTsmooth.PerformClick())
+        Dim s As frmSmooth = Ui.WaitForm(Of frmSmooth)()
+        Ui.Run(Sub()
+                   s.CBxyspike.Checked = True
+                   s.CBzspike.Checked = True
+                   s.BTapply.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() s.OK_Button.Enabled)
+        Ui.Run(Sub()
+                   Assert.Equal(500020, s.proc(2).X, 3)
+                   Assert.Equal(500173, s.proc(17).X, 3)
+                   Assert.Equal(10, s.proc(3).Z, 3)
+                   ' XY off: only the depth filter runs on the input; Apply pressed again while it
+                   ' runs starts nothing.
+                   s.CBxyspike.Checked = False
+                   s.BTapply.PerformClick()
+                   s.BTapply.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() s.OK_Button.Enabled)
+        Ui.Run(Sub() s.OK_Button.PerformClick())
+        Ui.WaitFor(Function() Not s.Visible)
+        Ui.Run(Sub()
+                   Assert.Equal(500070, f.navsmooth(2).X, 3)
+                   Assert.Equal(10, f.navsmooth(3).Z, 3)
                End Sub)
     End Sub
 

@@ -43,7 +43,12 @@ Public Class ScreensTests
         PlotAndSmoothTests.Smooth()
         Dim f As frmMain = Ui.Main()
         Dim target As String = Path.Combine(TestData.NewFolder(), "out.csv")
+        ' Written where the decimal mark is a comma.
+        Dim culture As Globalization.CultureInfo = Ui.Run(Function() Threading.Thread.CurrentThread.CurrentCulture)
+        Dim german As New Globalization.CultureInfo("de-DE")
         Dim x As frmExpCsv = Ui.Run(Function()
+                                        Threading.Thread.CurrentThread.CurrentCulture = german
+                                        Globalization.CultureInfo.DefaultThreadCurrentCulture = german
                                         Dim form As New frmExpCsv(f.navinput, f.navsmooth, f.filterOK)
                                         form.Show()
                                         Assert.Equal(9, form.LstAllFields.Items.Count)
@@ -55,7 +60,17 @@ Public Class ScreensTests
                                         form.BgwExpCsv.RunWorkerAsync(New Object() {target, form.LstSelFields.Items.Cast(Of String)().ToArray()})
                                         Return form
                                     End Function)
-        Ui.AnswerMessageBox(DialogResult.OK)
+        Try
+            Assert.Equal("", Ui.AnswerMessageBox(DialogResult.OK))
+        Finally
+            Ui.Run(Sub()
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                       Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+                   End Sub)
+        End Try
+        ' A file that cannot be written is reported.
+        Ui.Run(Sub() x.BgwExpCsv.RunWorkerAsync(New Object() {Path.Combine(TestData.NewFolder(), "missing", "out.csv"), x.LstSelFields.Items.Cast(Of String)().ToArray()}))
+        Assert.Equal("Export to CSV", Ui.AnswerMessageBox(DialogResult.OK))
         Ui.Run(Sub() x.Close())
         Dim lines As String() = IO.File.ReadAllLines(target)
         Assert.Equal("Date&Time,Event Number,Line Name,Easting (Raw),Northing (Raw),Northing (Processed),Elevation (Raw)", lines(0))
@@ -96,6 +111,18 @@ Public Class ScreensTests
         Assert.Equal(11, first.Length)
         Assert.Equal("10.000", first(10))
         Assert.True(IO.File.Exists(Path.Combine(outDir, "L001.cnv")))
+        ' Files that cannot be written are reported; Export pressed again while it runs starts nothing.
+        Dim x As frmExpCoda = Ui.Run(Function() Application.OpenForms.OfType(Of frmExpCoda)().First())
+        Ui.WaitFor(Function() Not x.BgwExpCoda.IsBusy)
+        Ui.Run(Sub()
+                   x.LbDestPath.Text = Path.Combine(outDir, "missing") & "\"
+                   x.BtExport.Enabled = True
+                   x.BtExport.PerformClick()
+                   x.BtExport.PerformClick()
+               End Sub)
+        Assert.Equal("Export to Coda", Ui.AnswerMessageBox(DialogResult.OK))
+        Ui.WaitFor(Function() Not x.BgwExpCoda.IsBusy)
+        Ui.Run(Sub() x.Close())
     End Sub
 
 End Class

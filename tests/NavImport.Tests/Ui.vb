@@ -92,17 +92,40 @@ Friend Module Ui
         Return Run(Function() Global.NavImport.My.MyProject.Forms.frmMain)
     End Function
 
-    ''' <summary>Answers the message box the program shows next by pressing the given button.</summary>
-    Public Sub AnswerMessageBox(answer As DialogResult)
+    ''' <summary>
+    ''' Answers the message box the program shows next by pressing the given button, and returns
+    ''' the box's caption.
+    ''' </summary>
+    Public Function AnswerMessageBox(answer As DialogResult) As String
         Dim box As Form = Nothing
         WaitFor(Function()
                     box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
                     Return box IsNot Nothing
                 End Function)
+        Return Run(Function()
+                       Dim button As Button = box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer.ToString())
+                       button.PerformClick()
+                       Return box.Text
+                   End Function)
+    End Function
+
+    ''' <summary>Answers the file dialog the program shows next: Cancel, or the given file name and OK.</summary>
+    Public Sub AnswerFileDialog(Optional fileName As String = Nothing)
+        Dim dialog As Form = Nothing
+        WaitFor(Function()
+                    dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "DialogForm")
+                    Return dialog IsNot Nothing
+                End Function)
         Run(Sub()
-                Dim button As Button = box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer.ToString())
-                button.PerformClick()
+                Dim buttons As IEnumerable(Of Button) = dialog.Controls.OfType(Of Button)()
+                If fileName Is Nothing Then
+                    buttons.First(Function(b) b.Text = "Cancel").PerformClick()
+                Else
+                    dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                    buttons.First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                End If
             End Sub)
+        WaitFor(Function() Not dialog.Visible)
     End Sub
 
     ''' <summary>Shows the dialog make creates, modally, lets drive work it and waits until it closes.</summary>
