@@ -344,12 +344,12 @@ Public Class frmExportKml
         LineString = New XElement("LineString")
         ' tessellate 1 lets the line follow the globe surface between vertices.
         LineString.Add(New XElement("tessellate", 1))
-        ' KML wants longitude,latitude,altitude. X holds longitude and Y latitude, both in
-        ' radians.
+        ' KML wants longitude,latitude,altitude, with "." as the decimal mark. X holds longitude and
+        ' Y latitude, both in radians.
         LineString.Add(New XElement("coordinates", _
-                                    MathFunctions.RadDeg(FirstPoint.X) & "," & _
-                                    MathFunctions.RadDeg(FirstPoint.Y) & "," & _
-                                    FirstPoint.Z))
+                                    MathFunctions.RadDeg(FirstPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                                    MathFunctions.RadDeg(FirstPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                                    FirstPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
         Placemark.Add(LineString)
 
         Return Placemark
@@ -358,7 +358,7 @@ Public Class frmExportKml
     Private Function KmlLineAppendCoord(ByVal NewPoint As Point3D, ByRef Placemark As XElement) As Boolean
         Dim OldCoord As String = Placemark.Element("coordinates").Value
 
-        Dim NewCoord As String = OldCoord & " " & MathFunctions.RadDeg(NewPoint.X) & "," & MathFunctions.RadDeg(NewPoint.Y) & "," & NewPoint.Z
+        Dim NewCoord As String = OldCoord & " " & MathFunctions.RadDeg(NewPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & MathFunctions.RadDeg(NewPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & NewPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)
         Placemark.Element("coordinates").Value = NewCoord
 
         Return True
@@ -416,9 +416,9 @@ Public Class frmExportKml
         placemark.Add(New XElement("description", New XCData(doctext)))
         point = New XElement("Point")
         point.Add(New XElement("coordinates", _
-                               MathFunctions.RadDeg(FixPoint.X) & "," & _
-                               MathFunctions.RadDeg(FixPoint.Y) & "," & _
-                               FixPoint.Z))
+                               MathFunctions.RadDeg(FixPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                               MathFunctions.RadDeg(FixPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                               FixPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
         placemark.Add(point)
 
         Return placemark

@@ -110,14 +110,10 @@ Public Class GeoTests
         Dim pv As ConversionParameters = ConversionParameters.SetConversion(-87.5, -98, -121, Deg(0, 0, 1), Deg(0, 0, 2), Deg(0, 0, 3), 4.5, True)
         Dim e2 As Ellipsoid = Nothing, p2 As ProjectionParam = Nothing, c2 As ConversionParameters = Nothing
         ' Saved and loaded where the decimal mark is a comma.
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            Assert.True(SaveDatumX(Path.Combine(dir, "a.crsx"), ell, tm, pv))
-            Assert.True(LoadDatumX(Path.Combine(dir, "a.crsx"), e2, p2, c2))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        Ui.WithCulture("de-DE", Sub()
+                                    Assert.True(SaveDatumX(Path.Combine(dir, "a.crsx"), ell, tm, pv))
+                                    Assert.True(LoadDatumX(Path.Combine(dir, "a.crsx"), e2, p2, c2))
+                                End Sub)
         Assert.Equal(-87.5, c2.DeltaX)
         Assert.Equal(-121, c2.DeltaZ)
         Assert.Equal({ell.ID, ell.SemiMayorAxis, ell.InvFlattening}, {CDbl(e2.ID), e2.SemiMayorAxis, e2.InvFlattening})

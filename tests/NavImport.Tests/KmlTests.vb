@@ -3,7 +3,7 @@ Imports System.Globalization
 ''' <summary>"Export to KML ...": the grid track converted to WGS 84 and written as KML.</summary>
 Public Class KmlTests
 
-    Private Shared Function ExportKml(Optional setCrs As Action(Of frmExportKml) = Nothing, Optional csv As String = Nothing) As XDocument
+    Private Shared Function ExportKml(Optional setCrs As Action(Of frmExportKml) = Nothing, Optional csv As String = Nothing, Optional culture As String = "en-US") As XDocument
         ParseTests.ParseCsv(If(csv, TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "k.csv"), 3, 20)))
         PlotAndSmoothTests.SetPlotPreferences(Sub(p)
                                                   p.CBLenable.Checked = True
@@ -15,7 +15,7 @@ Public Class KmlTests
         Dim k As frmExportKml = OpenExport()
         If setCrs IsNot Nothing Then setCrs(k)
         Dim file As String = Path.Combine(TestData.NewFolder(), "track.kml")
-        Create(k, file)
+        Ui.WithCulture(culture, Sub() Create(k, file))
         Ui.Run(Sub() k.Close())
         Ui.WaitFor(Function() Not k.Visible)
         Return XDocument.Load(file)
@@ -97,8 +97,9 @@ Public Class KmlTests
                                                     End Sub)
                                              Ui.WaitFor(Function() Not c.Visible)
                                              Assert.StartsWith("International 1924 (7022)", Ui.Run(Function() k.LbEllipsoid.Text))
-                                         End Sub)
-        ' Computed independently (Krueger series, ECEF shift) for E 500000, N 5761038.213.
+                                         End Sub, culture:="de-DE")
+        ' Computed independently (Krueger series, ECEF shift) for E 500000, N 5761038.213, and
+        ' written with "." where the decimal mark is a comma.
         Dim p As Double() = FirstCoordinate(doc)
         Assert.Equal(2.998641371, p(0), 6)
         Assert.Equal(51.998107875, p(1), 6)

@@ -24,14 +24,10 @@ Public Class P190ExportTests
         Dim file As String = Path.Combine(TestData.NewFolder(), "header.xml")
         Dim back As p190header = Nothing
         ' Saved and loaded where the decimal mark is a comma.
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Try
-            Assert.True(SaveP190Header(h, file))
-            Assert.True(LoadP190Header(back, file))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        Ui.WithCulture("de-DE", Sub()
+                                    Assert.True(SaveP190Header(h, file))
+                                    Assert.True(LoadP190Header(back, file))
+                                End Sub)
         Assert.Equal("North Sea", back.SrvArea)
         Assert.Equal(1.5D, back.GmtSft)
         Assert.Equal(h.SrvDate, back.SrvDate)

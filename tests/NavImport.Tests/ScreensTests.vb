@@ -43,12 +43,7 @@ Public Class ScreensTests
         PlotAndSmoothTests.Smooth()
         Dim f As frmMain = Ui.Main()
         Dim target As String = Path.Combine(TestData.NewFolder(), "out.csv")
-        ' Written where the decimal mark is a comma.
-        Dim culture As Globalization.CultureInfo = Ui.Run(Function() Threading.Thread.CurrentThread.CurrentCulture)
-        Dim german As New Globalization.CultureInfo("de-DE")
         Dim x As frmExpCsv = Ui.Run(Function()
-                                        Threading.Thread.CurrentThread.CurrentCulture = german
-                                        Globalization.CultureInfo.DefaultThreadCurrentCulture = german
                                         Dim form As New frmExpCsv(f.navinput, f.navsmooth, f.filterOK)
                                         form.Show()
                                         Assert.Equal(9, form.LstAllFields.Items.Count)
@@ -57,17 +52,13 @@ Public Class ScreensTests
                                         form.LstAllFields.SelectedIndex = 7
                                         form.BtAdd.PerformClick()
                                         form.BtUp.PerformClick()
-                                        form.BgwExpCsv.RunWorkerAsync(New Object() {target, form.LstSelFields.Items.Cast(Of String)().ToArray()})
                                         Return form
                                     End Function)
-        Try
-            Assert.Equal("", Ui.AnswerMessageBox(DialogResult.OK))
-        Finally
-            Ui.Run(Sub()
-                       Threading.Thread.CurrentThread.CurrentCulture = culture
-                       Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
-                   End Sub)
-        End Try
+        ' Written where the decimal mark is a comma.
+        Ui.WithCulture("de-DE", Sub()
+                                    Ui.Run(Sub() x.BgwExpCsv.RunWorkerAsync(New Object() {target, x.LstSelFields.Items.Cast(Of String)().ToArray()}))
+                                    Assert.Equal("", Ui.AnswerMessageBox(DialogResult.OK))
+                                End Sub)
         ' A file that cannot be written is reported.
         Ui.Run(Sub() x.BgwExpCsv.RunWorkerAsync(New Object() {Path.Combine(TestData.NewFolder(), "missing", "out.csv"), x.LstSelFields.Items.Cast(Of String)().ToArray()}))
         Assert.Equal("Export to CSV", Ui.AnswerMessageBox(DialogResult.OK))

@@ -43,29 +43,65 @@ Friend Module Ui
                          End Function)
     End Sub
 
+    ''' <summary>What an action started with Post threw; the next step on the UI thread throws it on.</summary>
+    Private PostError As Exception
+
     ''' <summary>Runs f on the UI thread and returns its result.</summary>
     Public Function Run(Of T)(f As Func(Of T)) As T
         If Host Is Nothing Then Start()
         ' Without the test's execution context the step sees the program's own default
         ' instances (frmMain, frmSmooth ...), not new ones.
+        Dim result As T
         Using ExecutionContext.SuppressFlow()
-            Return DirectCast(Host.Invoke(f), T)
+            result = DirectCast(Host.Invoke(f), T)
         End Using
+        Dim posted As Exception = Interlocked.Exchange(PostError, Nothing)
+        If posted IsNot Nothing Then Throw New InvalidOperationException("A posted step threw: " & posted.Message, posted)
+        Return result
     End Function
 
     Public Sub Run(a As Action)
-        If Host Is Nothing Then Start()
-        Using ExecutionContext.SuppressFlow()
-            Host.Invoke(a)
-        End Using
+        Run(Function()
+                a()
+                Return True
+            End Function)
     End Sub
 
-    ''' <summary>Starts a on the UI thread without waiting, for actions that open a modal dialog.</summary>
+    ''' <summary>
+    ''' Starts a on the UI thread without waiting, for actions that open a modal dialog. What it
+    ''' throws is kept for the next step, as BeginInvoke would drop it.
+    ''' </summary>
     Public Sub Post(a As Action)
         If Host Is Nothing Then Start()
         Using ExecutionContext.SuppressFlow()
-            Host.BeginInvoke(a)
+            Host.BeginInvoke(Sub()
+                                 Try
+                                     a()
+                                 Catch ex As Exception
+                                     PostError = ex
+                                 End Try
+                             End Sub)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs a with the named culture on this thread, on the program's UI thread and on new
+    ''' threads such as the workers', then restores them.
+    ''' </summary>
+    Public Sub WithCulture(name As String, a As Action)
+        Dim culture As New Globalization.CultureInfo(name)
+        Dim before As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+        Dim uiBefore As Globalization.CultureInfo = Run(Function() Thread.CurrentThread.CurrentCulture)
+        Run(Sub() Thread.CurrentThread.CurrentCulture = culture)
+        Thread.CurrentThread.CurrentCulture = culture
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = culture
+        Try
+            a()
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+            Thread.CurrentThread.CurrentCulture = before
+            Run(Sub() Thread.CurrentThread.CurrentCulture = uiBefore)
+        End Try
     End Sub
 
     ''' <summary>Waits until cond, evaluated on the UI thread, holds.</summary>
@@ -102,11 +138,13 @@ Friend Module Ui
                     box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
                     Return box IsNot Nothing
                 End Function)
-        Return Run(Function()
-                       Dim button As Button = box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer.ToString())
-                       button.PerformClick()
-                       Return box.Text
-                   End Function)
+        Dim caption As String = Run(Function()
+                                        Dim button As Button = box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer.ToString())
+                                        button.PerformClick()
+                                        Return box.Text
+                                    End Function)
+        WaitFor(Function() Not box.Visible)
+        Return caption
     End Function
 
     ''' <summary>Answers the file dialog the program shows next: Cancel, or the given file name and OK.</summary>
