@@ -71,9 +71,9 @@ Public Class KmlTests
         Dim k As frmExportKml = OpenExport()
         Create(k, Path.Combine(TestData.NewFolder(), "missing", "track.kml"))
         Assert.Equal("Export to KML", Ui.AnswerMessageBox(DialogResult.OK))
+        Ui.WaitFor(Function() k.BtCreateKml.Enabled)
         Ui.Run(Sub()
                    Assert.Equal("Export failed", k.LbProgress.Text)
-                   Assert.True(k.BtCreateKml.Enabled)
                    k.Close()
                End Sub)
     End Sub

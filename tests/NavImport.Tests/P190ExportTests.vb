@@ -80,8 +80,9 @@ Public Class P190ExportTests
                    d.LstVsl.SelectedIndex = 0
                End Sub)
         ' Deleting vessel 1 keeps the tug's offset on the tug, now vessel 1.
-        Ui.Post(Sub() d.BtVslDel.PerformClick())
+        Dim clicked As Func(Of Boolean) = Ui.Post(Sub() d.BtVslDel.PerformClick())
         Ui.AnswerMessageBox(DialogResult.Yes)
+        Ui.WaitFor(clicked)
         Ui.Run(Sub()
                    Assert.Equal({"Tug"}, d.HeaderDefinition.Vsls.Select(Function(v) v.VesselName))
                    Assert.Equal(1, d.HeaderDefinition.Ofts(1).VesselID)
@@ -90,21 +91,25 @@ Public Class P190ExportTests
         Ui.Post(Sub() d.BtVslDel.PerformClick())
         Ui.Run(Sub() Assert.False(Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")))
         For i As Integer = 1 To 2
-            Ui.Post(Sub() d.BtOftDel.PerformClick())
+            clicked = Ui.Post(Sub() d.BtOftDel.PerformClick())
             Ui.AnswerMessageBox(DialogResult.Yes)
+            Ui.WaitFor(clicked)
         Next
         Ui.Run(Sub() Assert.Equal(0, d.LstOffset.Items.Count))
         ' New asks before the edits are lost, and so does Open for an edited header without a file.
-        Ui.Post(Sub() d.TsmNewHeader.PerformClick())
+        clicked = Ui.Post(Sub() d.TsmNewHeader.PerformClick())
         Ui.AnswerMessageBox(DialogResult.No)
+        Ui.WaitFor(clicked)
         Ui.Run(Sub() d.TbH0100.Text = "Edited area")
-        Ui.Post(Sub() d.TsmOpenHeader.PerformClick())
+        clicked = Ui.Post(Sub() d.TsmOpenHeader.PerformClick())
         Ui.AnswerMessageBox(DialogResult.No)
         Ui.AnswerFileDialog()
+        Ui.WaitFor(clicked)
         ' Saved through the dialog, the header belongs to its file.
         Dim copy As String = Path.Combine(dir, "copy.xml")
-        Ui.Post(Sub() d.TsmSaveHeader.PerformClick())
+        clicked = Ui.Post(Sub() d.TsmSaveHeader.PerformClick())
         Ui.AnswerFileDialog(copy)
+        Ui.WaitFor(clicked)
         Ui.Run(Sub()
                    Assert.Equal(copy, d.HeaderFile)
                    Assert.DoesNotContain("*", d.Text)

@@ -68,21 +68,26 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Starts a on the UI thread without waiting, for actions that open a modal dialog. What it
-    ''' throws is kept for the next step, as BeginInvoke would drop it.
+    ''' Starts a on the UI thread without waiting, for actions that open a modal dialog, and returns
+    ''' a condition that holds once a has ended. What a throws is kept for the next step, as
+    ''' BeginInvoke would drop it.
     ''' </summary>
-    Public Sub Post(a As Action)
+    Public Function Post(a As Action) As Func(Of Boolean)
         If Host Is Nothing Then Start()
+        Dim ended As Boolean
         Using ExecutionContext.SuppressFlow()
             Host.BeginInvoke(Sub()
                                  Try
                                      a()
                                  Catch ex As Exception
                                      PostError = ex
+                                 Finally
+                                     ended = True
                                  End Try
                              End Sub)
         End Using
-    End Sub
+        Return Function() ended
+    End Function
 
     ''' <summary>
     ''' Runs a with the named culture on this thread, on the program's UI thread and on new
