@@ -113,12 +113,20 @@ Public Class frmExpCoda
 
         Next
 
-        If Failed = "" Then
+        ' The files that could not be written go to RunWorkerCompleted, which reports on the form's
+        ' thread.
+        e.Result = Failed
+
+    End Sub
+
+    Private Sub BgwExpCoda_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwExpCoda.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show(e.Error.Message, "Export to Coda", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf CStr(e.Result) = "" Then
             System.Windows.Forms.MessageBox.Show("Export completed!")
         Else
-            System.Windows.Forms.MessageBox.Show("These files could not be written:" & Failed, "Export to Coda", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show("These files could not be written:" & CStr(e.Result), "Export to Coda", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
-
     End Sub
 
     Private Function CreateCnvFile(ByVal ContentNav() As Structures.navevent, ByVal CnvName As String) As Boolean

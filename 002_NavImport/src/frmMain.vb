@@ -542,7 +542,7 @@ Public Class frmMain
                             ' npoints + 1 counts lines across all files read so far. It matches
                             ' the physical line number only within the first file.
                             ErrText = ErrText & "Error at line: " & (npoints + 1)
-                            MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            e.Result = ErrText
                             IsNavParsed = False
                             ' Exit Sub still runs the Finally below, so the reader is disposed.
                             ' The final trim and the copy to navsmooth at the end of the sub are
@@ -553,7 +553,7 @@ Public Class frmMain
                             ErrText = "Error during the parse of input file:" & vbCrLf
                             ErrText = ErrText & files(n) & vbCrLf
                             ErrText = ErrText & "Error at line: " & (npoints + 1)
-                            MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            e.Result = ErrText
                             IsNavParsed = False
                             Exit Sub
                         End If
@@ -677,7 +677,7 @@ Public Class frmMain
                         ErrText = "Error during the parse of input file:" & vbCrLf
                         ErrText = ErrText & files(n) & vbCrLf
                         ErrText = ErrText & "Error at line: " & (npoints + 1)
-                        MessageBox.Show(ErrText, "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        e.Result = ErrText
                         IsNavParsed = False
                         Exit Sub
                     End If
@@ -765,6 +765,8 @@ Public Class frmMain
             BtExpDGN.Enabled = False
             BtExportKml.Enabled = False
         End If
+        ' The worker hands its parse error on, and it is shown here on the form's thread.
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then MessageBox.Show(CStr(e.Result), "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
     End Sub
@@ -956,7 +958,7 @@ Public Class frmMain
                             objReader.Close()
                             Dim msgError As String = "Record lines don't have 80 characters." & vbCrLf
                             msgError = msgError & files(n)
-                            MessageBox.Show(msgError)
+                            e.Result = msgError
                             Exit Sub
                         End If
 
@@ -1037,6 +1039,8 @@ Public Class frmMain
             BtExpDGN.Enabled = False
             BtExportKml.Enabled = False
         End If
+        ' The worker hands its record error on, and it is shown here on the form's thread.
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then MessageBox.Show(CStr(e.Result))
 
     End Sub
 

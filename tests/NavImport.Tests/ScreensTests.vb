@@ -54,10 +54,12 @@ Public Class ScreensTests
                                         form.BtUp.PerformClick()
                                         Return form
                                     End Function)
-        ' Written where the decimal mark is a comma.
+        ' Saved through the file dialog where the decimal mark is a comma.
         Ui.WithCulture("de-DE", Sub()
-                                    Ui.Run(Sub() x.BgwExpCsv.RunWorkerAsync(New Object() {target, x.LstSelFields.Items.Cast(Of String)().ToArray()}))
+                                    Ui.Post(Sub() x.BtSave.PerformClick())
+                                    Ui.AnswerFileDialog(target)
                                     Assert.Equal("", Ui.AnswerMessageBox(DialogResult.OK))
+                                    Ui.WaitFor(Function() x.BtSave.Enabled)
                                 End Sub)
         ' A file that cannot be written is reported.
         Ui.Run(Sub() x.BgwExpCsv.RunWorkerAsync(New Object() {Path.Combine(TestData.NewFolder(), "missing", "out.csv"), x.LstSelFields.Items.Cast(Of String)().ToArray()}))

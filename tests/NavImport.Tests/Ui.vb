@@ -90,8 +90,9 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Runs a with the named culture on this thread, on the program's UI thread and on new
-    ''' threads such as the workers', then restores them.
+    ''' Runs a with the named culture on this thread and on the program's UI thread, whose workers
+    ''' take it on, then restores both. a must wait until the completion handlers it causes have
+    ''' ended, as they put their worker's culture back on the UI thread when they end.
     ''' </summary>
     Public Sub WithCulture(name As String, a As Action)
         Dim culture As New Globalization.CultureInfo(name)
@@ -99,11 +100,9 @@ Friend Module Ui
         Dim uiBefore As Globalization.CultureInfo = Run(Function() Thread.CurrentThread.CurrentCulture)
         Run(Sub() Thread.CurrentThread.CurrentCulture = culture)
         Thread.CurrentThread.CurrentCulture = culture
-        Globalization.CultureInfo.DefaultThreadCurrentCulture = culture
         Try
             a()
         Finally
-            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
             Thread.CurrentThread.CurrentCulture = before
             Run(Sub() Thread.CurrentThread.CurrentCulture = uiBefore)
         End Try
