@@ -67,9 +67,7 @@ Public Class DgnTests
 
     <Fact>
     Public Sub AFirstRecordOnItsOwnLineIsLabelledAndTheDialogExportsAgain()
-        ' Line L1 is fix 1 alone, then fixes 6 to 10 on L2 and 11 to 15 on L3.
-        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "first.csv"), 3, 5)
-        IO.File.WriteAllLines(csv, IO.File.ReadAllLines(csv).Where(Function(r, i) i = 0 OrElse i >= 5))
+        Dim csv As String = TestData.WriteCsvWithALoneFirstRecord()
         Dim f As frmMain = Ui.Main()
         Dim log As String() = ExportDgn("Line", csv)
         Assert.Equal({"10", "15"}, log.Where(Function(l) l.StartsWith("KEYIN ") AndAlso IsNumeric(l.Substring(6))).Select(Function(l) l.Substring(6)))

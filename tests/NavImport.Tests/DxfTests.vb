@@ -104,9 +104,7 @@ Public Class DxfTests
 
     <Fact>
     Public Sub AFirstRecordOnItsOwnLineIsLabelledAndEachWriteHoldsOneDrawing()
-        ' Line L1 is fix 1 alone, then fixes 6 to 10 on L2 and 11 to 15 on L3.
-        Dim csv As String = TestData.WriteCsv(Path.Combine(TestData.NewFolder(), "first.csv"), 3, 5)
-        IO.File.WriteAllLines(csv, IO.File.ReadAllLines(csv).Where(Function(r, i) i = 0 OrElse i >= 5))
+        Dim csv As String = TestData.WriteCsvWithALoneFirstRecord()
         Dim x As frmExportDXF = Open("Line", "Cross", csv)
         Dim first As String = Path.Combine(TestData.NewFolder(), "first.dxf")
         Write(x, first, True)

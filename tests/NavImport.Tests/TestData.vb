@@ -38,6 +38,13 @@ Friend Module TestData
         ParseTests.ParseCsv(file)
     End Sub
 
+    ''' <summary>CSV rows where line L1 is fix 1 alone, then fixes 6 to 10 on L2 and 11 to 15 on L3.</summary>
+    Public Function WriteCsvWithALoneFirstRecord() As String
+        Dim file As String = WriteCsv(Path.Combine(NewFolder(), "first.csv"), 3, 5)
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(file).Where(Function(r, i) i = 0 OrElse i >= 5))
+        Return file
+    End Function
+
     ''' <summary>A UKOOA P1/90 record of 80 columns.</summary>
     Public Function P190Record(name As String, fix As Integer, e As Double, n As Double, depth As Double, time As Date) As String
         Return "S" & name.PadRight(12) & "   " & "1  " & fix.ToString().PadLeft(6) & "520000.00N" & "0030000.00E" &
