@@ -291,27 +291,27 @@ Public Class frmExportKml
                 TempText &= " dZ:" & Format(ConvParam.DeltaZ, "0.000") & vbNewLine
                 ' Rotations are stored in radians and shown in arc-seconds. For example, 1e-6 rad
                 ' is about 0.206".
-                TempText &= "rX:" & Format(MathFunctions.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
-                TempText &= " rY:" & Format(MathFunctions.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
-                TempText &= " rZ:" & Format(MathFunctions.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
+                TempText &= "rX:" & Format(EMath.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
+                TempText &= " rY:" & Format(EMath.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
+                TempText &= " rZ:" & Format(EMath.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
                 TempText &= "Scale Diff (ppm):" & Format(ConvParam.ScaleFactorPPM, "0.0000")
             Case "C"
                 TempText = "Coordinate Frame Rotation (US 7 param)" & vbNewLine
                 TempText &= "dX:" & Format(ConvParam.DeltaX, "0.000")
                 TempText &= " dY:" & Format(ConvParam.DeltaY, "0.000")
                 TempText &= " dZ:" & Format(ConvParam.DeltaZ, "0.000") & vbNewLine
-                TempText &= "rX:" & Format(MathFunctions.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
-                TempText &= " rY:" & Format(MathFunctions.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
-                TempText &= " rZ:" & Format(MathFunctions.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
+                TempText &= "rX:" & Format(EMath.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
+                TempText &= " rY:" & Format(EMath.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
+                TempText &= " rZ:" & Format(EMath.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
                 TempText &= "Scale Diff (ppm):" & Format(ConvParam.ScaleFactorPPM, "0.0000")
             Case "M"
                 TempText = "Molodensky-Badekas (10-param)" & vbNewLine
                 TempText &= "dX:" & Format(ConvParam.DeltaX, "0.000")
                 TempText &= " dY:" & Format(ConvParam.DeltaY, "0.000")
                 TempText &= " dZ:" & Format(ConvParam.DeltaZ, "0.000") & vbNewLine
-                TempText &= "rX:" & Format(MathFunctions.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
-                TempText &= " rY:" & Format(MathFunctions.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
-                TempText &= " rZ:" & Format(MathFunctions.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
+                TempText &= "rX:" & Format(EMath.RadDeg(ConvParam.RotationXrad) * 3600, "0.000")
+                TempText &= " rY:" & Format(EMath.RadDeg(ConvParam.RotationYrad) * 3600, "0.000")
+                TempText &= " rZ:" & Format(EMath.RadDeg(ConvParam.RotationZrad) * 3600, "0.000") & vbNewLine
                 TempText &= "Scale Diff (ppm):" & Format(ConvParam.ScaleFactorPPM, "0.0000") & vbNewLine
                 TempText &= "Xp:" & Format(ConvParam.RotationPointX, "0.00")
                 TempText &= " Yp:" & Format(ConvParam.RotationPointY, "0.00")
@@ -347,8 +347,8 @@ Public Class frmExportKml
         ' KML wants longitude,latitude,altitude, with "." as the decimal mark. X holds longitude and
         ' Y latitude, both in radians.
         LineString.Add(New XElement("coordinates", _
-                                    MathFunctions.RadDeg(FirstPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                                    MathFunctions.RadDeg(FirstPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                                    EMath.RadDeg(FirstPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                                    EMath.RadDeg(FirstPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
                                     FirstPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
         Placemark.Add(LineString)
 
@@ -358,7 +358,7 @@ Public Class frmExportKml
     Private Function KmlLineAppendCoord(ByVal NewPoint As Point3D, ByRef Placemark As XElement) As Boolean
         Dim OldCoord As String = Placemark.Element("coordinates").Value
 
-        Dim NewCoord As String = OldCoord & " " & MathFunctions.RadDeg(NewPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & MathFunctions.RadDeg(NewPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & NewPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)
+        Dim NewCoord As String = OldCoord & " " & EMath.RadDeg(NewPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & EMath.RadDeg(NewPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & NewPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)
         Placemark.Element("coordinates").Value = NewCoord
 
         Return True
@@ -404,8 +404,8 @@ Public Class frmExportKml
         doctext &= "Elevation: " & ZText & "<br>"
         doctext &= "Fix No.: " & NavPoint.fix & "<br>"
         doctext &= "Fix Time: " & Timetext & "<br><br>"
-        doctext &= "(WGS84) Latitude: " & ExtendedMath.Formattings.FormatDMS(FixPoint.Y, ExtendedMath.Formattings.DmsFormat.DmsSepSym, ExtendedMath.Formattings.DmsSign.NE_Sign, 4, True) & "<br>"
-        doctext &= "(WGS84) Longitude: " & ExtendedMath.Formattings.FormatDMS(FixPoint.X, ExtendedMath.Formattings.DmsFormat.DmsSepSym, ExtendedMath.Formattings.DmsSign.NE_Sign, 4, False) & "<br>"
+        doctext &= "(WGS84) Latitude: " & Formattings.FormatDMS(FixPoint.Y, Formattings.DmsFormat.DmsSepSym, Formattings.DmsSign.NE_Sign, 4, True) & "<br>"
+        doctext &= "(WGS84) Longitude: " & Formattings.FormatDMS(FixPoint.X, Formattings.DmsFormat.DmsSepSym, Formattings.DmsSign.NE_Sign, 4, False) & "<br>"
         doctext &= "(WGS84) Elevation: " & RealZText
         'Create XElemnts
         placemark = New XElement("Placemark")
@@ -416,8 +416,8 @@ Public Class frmExportKml
         placemark.Add(New XElement("description", New XCData(doctext)))
         point = New XElement("Point")
         point.Add(New XElement("coordinates", _
-                               MathFunctions.RadDeg(FixPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                               MathFunctions.RadDeg(FixPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                               EMath.RadDeg(FixPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
+                               EMath.RadDeg(FixPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
                                FixPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
         placemark.Add(point)
 

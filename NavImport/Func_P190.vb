@@ -523,7 +523,7 @@ Module Func_P190
                             TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
                             TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
                             TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
-                            tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ, ConversionParam)
+                            tmpHeader.SrvPrctSft = ConversionParameters.SetConversion(TransX, TransY, TransZ, ConversionParam)
 
                         Case "P", "C"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
@@ -552,11 +552,11 @@ Module Func_P190
                             ' P and C share the same parameters and differ only in the Boolean
                             ' passed to SetConversion: True for P, False for C.
                             If ConversionMethod = "P" Then
-                                tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ,
+                                tmpHeader.SrvPrctSft = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                                RotX, RotY, RotZ, ScaleFac,
                                                                                True, ConversionParam)
                             Else
-                                tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ,
+                                tmpHeader.SrvPrctSft = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                                RotX, RotY, RotZ, ScaleFac,
                                                                                False, ConversionParam)
                             End If
@@ -586,13 +586,13 @@ Module Func_P190
                             RotationPointX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
                             RotationPointY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
                             RotationPointZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
-                            tmpHeader.SrvPrctSft = DatumShift.SetConversion(TransX, TransY, TransZ,
+                            tmpHeader.SrvPrctSft = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                            RotX, RotY, RotZ, ScaleFac,
                                                                            RotationPointX, RotationPointY, RotationPointZ,
                                                                            ConversionParam)
 
                         Case Else
-                            tmpHeader.SrvPrctSft = DatumShift.SetConversion(0, 0, 0, ConversionParam)
+                            tmpHeader.SrvPrctSft = ConversionParameters.SetConversion(0, 0, 0, ConversionParam)
 
                     End Select
 
@@ -616,7 +616,7 @@ Module Func_P190
     ''' unit="deg".
     ''' </summary>
     Private Function SaveDatumXElement(NodeName As String, Ellipsoid As Ellipsoid,
-                                       Projection As Projection, ConversionParam As DatumShift) As XElement
+                                       Projection As ProjectionParam, ConversionParam As ConversionParameters) As XElement
 
         ' <SurveyedDatum version="0.1">
         '     <ellipsoid>
@@ -780,7 +780,7 @@ Module Func_P190
     ''' one fails.
     ''' </summary>
     Private Function LoadDatumXElement(DatumNode As XElement, ByRef Ellipsoid As Ellipsoid,
-                                       ByRef Projection As Projection, ByRef ConversionParam As DatumShift) As Boolean
+                                       ByRef Projection As ProjectionParam, ByRef ConversionParam As ConversionParameters) As Boolean
 
         Dim projLine() As String
 
@@ -968,7 +968,7 @@ Module Func_P190
                             TransX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
                             TransY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
                             TransZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
-                            ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ, DatumName)
+                            ConversionParam = ConversionParameters.SetConversion(TransX, TransY, TransZ, DatumName)
 
                         Case "P", "C"
                             Readparam = Split(ConvNode.Element("shift").Value, ",")
@@ -998,11 +998,11 @@ Module Func_P190
                             ' P passes True and C passes False. Otherwise they are handled
                             ' identically.
                             If ConversionName = "P" Then
-                                ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ,
+                                ConversionParam = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                                RotX, RotY, RotZ, ScaleFac,
                                                                                True, DatumName)
                             Else
-                                ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ,
+                                ConversionParam = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                                RotX, RotY, RotZ, ScaleFac,
                                                                                False, DatumName)
                             End If
@@ -1037,13 +1037,13 @@ Module Func_P190
                             RotationPointX = Double.Parse(Readparam(0), CultureInfo.InvariantCulture)
                             RotationPointY = Double.Parse(Readparam(1), CultureInfo.InvariantCulture)
                             RotationPointZ = Double.Parse(Readparam(2), CultureInfo.InvariantCulture)
-                            ConversionParam = DatumShift.SetConversion(TransX, TransY, TransZ,
+                            ConversionParam = ConversionParameters.SetConversion(TransX, TransY, TransZ,
                                                                            RotX, RotY, RotZ, ScaleFac,
                                                                            RotationPointX, RotationPointY,
                                                                            RotationPointZ, DatumName)
 
                         Case Else
-                            ConversionParam = DatumShift.SetConversion(0, 0, 0, DatumName)
+                            ConversionParam = ConversionParameters.SetConversion(0, 0, 0, DatumName)
 
                     End Select
 
