@@ -30,22 +30,22 @@ Public Class ProfileView
         Return True
     End Function
 
-    Private Sub NavView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ProfileView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.MoonStar1
         RawNavColor = Color.Gray
     End Sub
 
-    Private Sub NavView_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub ProfileView_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Shown comes after the first layout, so the fit uses the final client size.
         TsFitView.PerformClick()
     End Sub
 
-    Private Sub NavView_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub ProfileView_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         ' A paint wipes what drawlines drew, so the view is drawn again once it has a scale.
         If xympp <> 0 Then drawlines()
     End Sub
 
-    Private Sub NavView_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
+    Private Sub ProfileView_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         ' Drawing waits until navigation is parsed and the plot is set. Otherwise the view buttons
         ' are disabled.
         If (frmMain.IsNavParsed = True And frmMain.IsPlotSetted = True) Then
@@ -59,7 +59,7 @@ Public Class ProfileView
         End If
     End Sub
 
-    Private Sub NavView_ResizeEnd(sender As Object, e As EventArgs) Handles MyBase.ResizeEnd
+    Private Sub ProfileView_ResizeEnd(sender As Object, e As EventArgs) Handles MyBase.ResizeEnd
         centralpixel.X = Me.ClientRectangle.Width / 2
         centralpixel.Y = Me.ClientRectangle.Height / 2
         ' The old extent is read before updviewstat overwrites it. The view keeps its centre and
@@ -73,7 +73,7 @@ Public Class ProfileView
     ''' Arrows pan by a third of the view. Minus, plus, PageDown, PageUp and the numpad keys zoom,
     ''' End fits, and F5 redraws.
     ''' </summary>
-    Private Sub NavView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub ProfileView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Left Then Call MoveWest()
         If e.KeyCode = Keys.Right Then Call MoveEast()
         If e.KeyCode = Keys.Up Then Call MoveNorth()

@@ -1,8 +1,6 @@
 ''' <summary>
 ''' Local Structures.
 ''' These structures exist to store the settings values.
-''' </summary>
-''' <summary>
 ''' Module members are promoted to the namespace, so these structures can be named as
 ''' NavImport.linestyle and so on, without the module name.
 ''' </summary>

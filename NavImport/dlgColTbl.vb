@@ -8,7 +8,7 @@ Public Class dlgColTbl
 
 
 
-    Private Sub Dialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub dlgColTbl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Dim g As Graphics = Me.CreateGraphics()
 

@@ -65,7 +65,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Program's version number and title.
         Me.Text = "Nav Import  v." + My.Application.Info.Version.ToString
@@ -701,7 +701,7 @@ Public Class frmMain
                 If Not objReader Is Nothing Then
 
                     ' Runs on normal end and on every Exit Sub inside the Try.
-                    CType(objReader, IDisposable).Dispose()
+                    objReader.Dispose()
 
                 End If
             End Try
@@ -912,8 +912,7 @@ Public Class frmMain
                             ' The point's line is the header name followed by the record's own
                             ' line name. A track change is therefore counted when either part
                             ' changes.
-                            navinput(npoints).line = (line_name) _
-                                                     & (lineName)
+                            navinput(npoints).line = line_name & lineName
 
                             'Converting Julian Day and time to Date
                             Dim iJulianDay As Integer = CInt(Trim(julianDay))
@@ -972,7 +971,7 @@ Public Class frmMain
             Finally
                 If Not objReader Is Nothing Then
 
-                    CType(objReader, IDisposable).Dispose()
+                    objReader.Dispose()
 
                 End If
             End Try
