@@ -976,11 +976,11 @@ Public Module CrsFiles
                 xProj10.SetAttributeValue("unit", "degree")
                 ' Written as longitude,latitude in degrees. The "degree" unit makes the loader
                 ' apply DegRad when it reads the pair back.
-                xProj10.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj10.Value = JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin))
                 xProj12 = New XElement("scalefactor")
                 xProj12.Value = Projection.OriginScale
                 xProj11 = New XElement("falsecoords")
-                xProj11.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj11.Value = JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)
                 'add projection elements (TMerc)
                 xProje.Add(xProj10)
                 xProje.Add(xProj12)
@@ -991,11 +991,11 @@ Public Module CrsFiles
                 'set element of projection (Merc)
                 xProj7 = New XElement("origin")
                 xProj7.SetAttributeValue("unit", "degree")
-                xProj7.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj7.Value = JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin))
                 xProj9 = New XElement("scalefactor")
                 xProj9.Value = Projection.OriginScale
                 xProj8 = New XElement("falsecoords")
-                xProj8.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj8.Value = JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)
                 'add projection elements (Merc)
                 xProje.Add(xProj7)
                 xProje.Add(xProj9)
@@ -1006,11 +1006,11 @@ Public Module CrsFiles
                 'set element of projection (LCC1)
                 xProj2 = New XElement("origin")
                 xProj2.SetAttributeValue("unit", "degree")
-                xProj2.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj2.Value = JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin))
                 XProj6 = New XElement("scalefactor")
                 XProj6.Value = Projection.OriginScale
                 xProj5 = New XElement("falsecoords")
-                xProj5.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj5.Value = JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)
                 'add projection elements (LCC1)
                 xProje.Add(xProj2)
                 xProje.Add(XProj6)
@@ -1021,12 +1021,12 @@ Public Module CrsFiles
                 'set element of projection (LCC2)
                 xProj13 = New XElement("origin")
                 xProj13.SetAttributeValue("unit", "degree")
-                xProj13.Value = RadDeg(Projection.LongOrigin).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj13.Value = JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin))
                 xProj14 = New XElement("stdparallel")
                 xProj14.SetAttributeValue("unit", "degree")
-                xProj14.Value = RadDeg(Projection.FirstParallel).ToString(Globalization.CultureInfo.InvariantCulture) & "," & RadDeg(Projection.SecondParallel).ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj14.Value = JoinInvariant(RadDeg(Projection.FirstParallel), RadDeg(Projection.SecondParallel))
                 xProj15 = New XElement("falsecoords")
-                xProj15.Value = Projection.FalseEasting.ToString(Globalization.CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(Globalization.CultureInfo.InvariantCulture)
+                xProj15.Value = JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)
                 'add projection elements (LCC2)
                 xProje.Add(xProj13)
                 xProje.Add(xProj14)
@@ -1052,16 +1052,16 @@ Public Module CrsFiles
         xConve.SetAttributeValue("method", ConversionParam.Method)
         'set elements
         xConv1 = New XElement("shift")
-        xConv1.Value = ConversionParam.DeltaX.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.DeltaY.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.DeltaZ.ToString(Globalization.CultureInfo.InvariantCulture)
+        xConv1.Value = JoinInvariant(ConversionParam.DeltaX, ConversionParam.DeltaY, ConversionParam.DeltaZ)
         xConv2 = New XElement("rotation")
         ' Written in arc seconds from the Rotation...sec properties. The "second" unit makes
         ' the loader divide by 3600 and apply DegRad.
         xConv2.SetAttributeValue("unit", "second")
-        xConv2.Value = ConversionParam.RotationXsec.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationYsec.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationZsec.ToString(Globalization.CultureInfo.InvariantCulture)
+        xConv2.Value = JoinInvariant(ConversionParam.RotationXsec, ConversionParam.RotationYsec, ConversionParam.RotationZsec)
         xConv3 = New XElement("scalefactor")
         xConv3.Value = ConversionParam.ScaleFactorPPM
         xConv4 = New XElement("referencepoint")
-        xConv4.Value = ConversionParam.RotationPointX.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationPointY.ToString(Globalization.CultureInfo.InvariantCulture) & "," & ConversionParam.RotationPointZ.ToString(Globalization.CultureInfo.InvariantCulture)
+        xConv4.Value = JoinInvariant(ConversionParam.RotationPointX, ConversionParam.RotationPointY, ConversionParam.RotationPointZ)
         ' All four elements are built, but only those the method needs are attached, matching
         ' what the loader reads for each letter.
         Select Case UCase(Left(ConversionParam.Method, 1))

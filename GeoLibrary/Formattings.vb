@@ -34,6 +34,12 @@ Public Module Formattings
         Return degText & "°" & m.ToString("00") & "'" & secText & Chr(34) & letter
     End Function
 
+    ''' <summary>The values joined by commas, each with "." as the decimal mark: the form of the number
+    ''' pairs and triples in the datum, header and KML files.</summary>
+    Public Function JoinInvariant(ParamArray values() As Double) As String
+        Return String.Join(",", values.Select(Function(v) v.ToString(CultureInfo.InvariantCulture)))
+    End Function
+
     ''' <summary>Seconds, with fractions, from 1970-01-01 00:00:00 to the given time.</summary>
     Public Function FormatPosixTime(time As Date) As Double
         Return (time - New Date(1970, 1, 1)).TotalSeconds

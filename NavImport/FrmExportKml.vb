@@ -347,9 +347,7 @@ Public Class frmExportKml
         ' KML wants longitude,latitude,altitude, with "." as the decimal mark. X holds longitude and
         ' Y latitude, both in radians.
         LineString.Add(New XElement("coordinates", _
-                                    EMath.RadDeg(FirstPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                                    EMath.RadDeg(FirstPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                                    FirstPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
+                                    JoinInvariant(EMath.RadDeg(FirstPoint.X), EMath.RadDeg(FirstPoint.Y), FirstPoint.Z)))
         Placemark.Add(LineString)
 
         Return Placemark
@@ -358,7 +356,7 @@ Public Class frmExportKml
     Private Function KmlLineAppendCoord(ByVal NewPoint As Point3D, ByRef Placemark As XElement) As Boolean
         Dim OldCoord As String = Placemark.Element("coordinates").Value
 
-        Dim NewCoord As String = OldCoord & " " & EMath.RadDeg(NewPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & EMath.RadDeg(NewPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & NewPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)
+        Dim NewCoord As String = OldCoord & " " & JoinInvariant(EMath.RadDeg(NewPoint.X), EMath.RadDeg(NewPoint.Y), NewPoint.Z)
         Placemark.Element("coordinates").Value = NewCoord
 
         Return True
@@ -416,9 +414,7 @@ Public Class frmExportKml
         placemark.Add(New XElement("description", New XCData(doctext)))
         point = New XElement("Point")
         point.Add(New XElement("coordinates", _
-                               EMath.RadDeg(FixPoint.X).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                               EMath.RadDeg(FixPoint.Y).ToString(Globalization.CultureInfo.InvariantCulture) & "," & _
-                               FixPoint.Z.ToString(Globalization.CultureInfo.InvariantCulture)))
+                               JoinInvariant(EMath.RadDeg(FixPoint.X), EMath.RadDeg(FixPoint.Y), FixPoint.Z)))
         placemark.Add(point)
 
         Return placemark

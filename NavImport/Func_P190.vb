@@ -305,40 +305,28 @@ Module Func_P190
         ' 10-parameter methods. It is always written in arc seconds.
         Dim tmpConver As New XElement("rotation")
         tmpConver.SetAttributeValue("unit", "sec")
-        tmpConver.Value = HeaderDefinition.SrvPrctSft.RotationXsec.ToString(CultureInfo.InvariantCulture) & "," &
-                          HeaderDefinition.SrvPrctSft.RotationYsec.ToString(CultureInfo.InvariantCulture) & "," &
-                          HeaderDefinition.SrvPrctSft.RotationZsec.ToString(CultureInfo.InvariantCulture)
+        tmpConver.Value = JoinInvariant(HeaderDefinition.SrvPrctSft.RotationXsec, HeaderDefinition.SrvPrctSft.RotationYsec, HeaderDefinition.SrvPrctSft.RotationZsec)
 
         ' Each method writes exactly the elements its load branch reads. GC3p writes the shift
         ' only. PV7p and CF7p add rotation and scalefactor. MB10p also adds referencepoint.
         Select Case HeaderDefinition.SrvPrctSft.ShortMethod
 
             Case "GC3p"
-                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvXML.Add(New XElement("shift", JoinInvariant(HeaderDefinition.SrvPrctSft.DeltaX, HeaderDefinition.SrvPrctSft.DeltaY, HeaderDefinition.SrvPrctSft.DeltaZ)))
 
             Case "PV7p", "CF7p"
-                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvXML.Add(New XElement("shift", JoinInvariant(HeaderDefinition.SrvPrctSft.DeltaX, HeaderDefinition.SrvPrctSft.DeltaY, HeaderDefinition.SrvPrctSft.DeltaZ)))
                 ConvXML.Add(tmpConver)
                 ConvXML.Add(New XElement("scalefactor", CStr(HeaderDefinition.SrvPrctSft.ScaleFactorPPM)))
 
             Case "MB10p"
 
-                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvXML.Add(New XElement("shift", JoinInvariant(HeaderDefinition.SrvPrctSft.DeltaX, HeaderDefinition.SrvPrctSft.DeltaY, HeaderDefinition.SrvPrctSft.DeltaZ)))
                 ConvXML.Add(tmpConver)
                 ConvXML.Add(New XElement("scalefactor", CStr(HeaderDefinition.SrvPrctSft.ScaleFactorPPM)))
-                ConvXML.Add(New XElement("referencepoint", HeaderDefinition.SrvPrctSft.RotationPointX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           HeaderDefinition.SrvPrctSft.RotationPointY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           HeaderDefinition.SrvPrctSft.RotationPointZ.ToString(CultureInfo.InvariantCulture)))
+                ConvXML.Add(New XElement("referencepoint", JoinInvariant(HeaderDefinition.SrvPrctSft.RotationPointX, HeaderDefinition.SrvPrctSft.RotationPointY, HeaderDefinition.SrvPrctSft.RotationPointZ)))
             Case Else
-                ConvXML.Add(New XElement("shift", HeaderDefinition.SrvPrctSft.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                  HeaderDefinition.SrvPrctSft.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvXML.Add(New XElement("shift", JoinInvariant(HeaderDefinition.SrvPrctSft.DeltaX, HeaderDefinition.SrvPrctSft.DeltaY, HeaderDefinition.SrvPrctSft.DeltaZ)))
 
         End Select
 
@@ -677,41 +665,41 @@ Module Func_P190
                 ProjXElement.SetAttributeValue("method", "TMerc")
                 ' The origin is written longitude first, then latitude. The loader reads it in
                 ' this order, even though SetTMerc takes latitude first.
-                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
+                Dim OriginNode As New XElement("origin", JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin)))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(New XElement("scalefactor", CStr(Projection.OriginScale)))
-                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
+                ProjXElement.Add(New XElement("falsecoords", JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)))
             Case "MERC"
                 ProjXElement.SetAttributeValue("method", "Merc")
                 Dim OriginNode As New XElement("origin")
                 OriginNode.SetAttributeValue("unit", "deg")
-                OriginNode.Value = RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture)
+                OriginNode.Value = JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin))
                 Dim ScaleNode As New XElement("scalefactor")
                 ScaleNode.Value = CStr(Projection.OriginScale)
                 Dim FalseNode As New XElement("falsecoords")
-                FalseNode.Value = Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)
+                FalseNode.Value = JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(ScaleNode)
                 ProjXElement.Add(FalseNode)
             Case "LCC1"
                 ProjXElement.SetAttributeValue("method", "LCC1")
-                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
+                Dim OriginNode As New XElement("origin", JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin)))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ProjXElement.Add(New XElement("scalefactor", CStr(Projection.OriginScale)))
-                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
+                ProjXElement.Add(New XElement("falsecoords", JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)))
             Case "LCC2"
                 ProjXElement.SetAttributeValue("method", "LCC2")
-                Dim OriginNode As New XElement("origin", RadDeg(Projection.LongOrigin).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.LatOrigin).ToString(CultureInfo.InvariantCulture))
+                Dim OriginNode As New XElement("origin", JoinInvariant(RadDeg(Projection.LongOrigin), RadDeg(Projection.LatOrigin)))
                 OriginNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(OriginNode)
                 ' LCC2 writes standard parallels instead of a scale factor. The LCC2 load branch
                 ' reads no scalefactor.
-                Dim StdParNode As New XElement("stdparallel", RadDeg(Projection.FirstParallel).ToString(CultureInfo.InvariantCulture) & "," & RadDeg(Projection.SecondParallel).ToString(CultureInfo.InvariantCulture))
+                Dim StdParNode As New XElement("stdparallel", JoinInvariant(RadDeg(Projection.FirstParallel), RadDeg(Projection.SecondParallel)))
                 StdParNode.SetAttributeValue("unit", "deg")
                 ProjXElement.Add(StdParNode)
-                ProjXElement.Add(New XElement("falsecoords", Projection.FalseEasting.ToString(CultureInfo.InvariantCulture) & "," & Projection.FalseNorthing.ToString(CultureInfo.InvariantCulture)))
+                ProjXElement.Add(New XElement("falsecoords", JoinInvariant(Projection.FalseEasting, Projection.FalseNorthing)))
             ' Any other method name is written as UTM zone 31 North, so reading the file back
             ' yields that projection, not the original one.
             Case Else
@@ -732,37 +720,25 @@ Module Func_P190
 
         Dim RotationNode As New XElement("rotation")
         RotationNode.SetAttributeValue("unit", "sec")
-        RotationNode.Value = ConversionParam.RotationXsec.ToString(CultureInfo.InvariantCulture) & "," &
-                             ConversionParam.RotationYsec.ToString(CultureInfo.InvariantCulture) & "," &
-                             ConversionParam.RotationZsec.ToString(CultureInfo.InvariantCulture)
+        RotationNode.Value = JoinInvariant(ConversionParam.RotationXsec, ConversionParam.RotationYsec, ConversionParam.RotationZsec)
         ' Each method writes the same element set as the SurveyedProcessedConversion block in
         ' SaveP190Header, so both sections share one reader layout.
         Select Case ConversionParam.ShortMethod
 
             Case "GC3p"
-                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvertXelement.Add(New XElement("shift", JoinInvariant(ConversionParam.DeltaX, ConversionParam.DeltaY, ConversionParam.DeltaZ)))
 
             Case "PV7p", "CF7p"
-                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvertXelement.Add(New XElement("shift", JoinInvariant(ConversionParam.DeltaX, ConversionParam.DeltaY, ConversionParam.DeltaZ)))
                 ConvertXelement.Add(RotationNode)
                 ConvertXelement.Add(New XElement("scalefactor", CStr(ConversionParam.ScaleFactorPPM)))
             Case "MB10p"
-                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvertXelement.Add(New XElement("shift", JoinInvariant(ConversionParam.DeltaX, ConversionParam.DeltaY, ConversionParam.DeltaZ)))
                 ConvertXelement.Add(RotationNode)
                 ConvertXelement.Add(New XElement("scalefactor", CStr(ConversionParam.ScaleFactorPPM)))
-                ConvertXelement.Add(New XElement("referencepoint", ConversionParam.RotationPointX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                                   ConversionParam.RotationPointY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                                   ConversionParam.RotationPointZ.ToString(CultureInfo.InvariantCulture)))
+                ConvertXelement.Add(New XElement("referencepoint", JoinInvariant(ConversionParam.RotationPointX, ConversionParam.RotationPointY, ConversionParam.RotationPointZ)))
             Case Else
-                ConvertXelement.Add(New XElement("shift", ConversionParam.DeltaX.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaY.ToString(CultureInfo.InvariantCulture) & "," &
-                                                           ConversionParam.DeltaZ.ToString(CultureInfo.InvariantCulture)))
+                ConvertXelement.Add(New XElement("shift", JoinInvariant(ConversionParam.DeltaX, ConversionParam.DeltaY, ConversionParam.DeltaZ)))
 
         End Select
 
