@@ -730,8 +730,19 @@ Public Class frmMain
     Private Sub BGW2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BGW2.RunWorkerCompleted
 
 
+        ParseCompleted(e)
+        ' The worker hands its parse error on, and it is shown here on the form's thread.
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then MessageBox.Show(CStr(e.Result), "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+
+    End Sub
+
+    ''' <summary>
+    ''' What the three parse workers' completions share: the counts, the status picture and the
+    ''' buttons, after the track is parsed or not. A worker that threw left a partial track.
+    ''' </summary>
+    Private Sub ParseCompleted(e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Timer1.Stop()
-        ' A worker that threw left a partial track.
         If e.Error IsNot Nothing Then IsNavParsed = False
 
         Lpoints.Text = npoints + 1
@@ -740,7 +751,6 @@ Public Class frmMain
 
         BTparse.Enabled = True
         If IsNavParsed = True Then
-            '
             PB1.Image = My.Resources.statustrue
             BTsmooth.Enabled = True
             BTreset.Enabled = True
@@ -765,10 +775,6 @@ Public Class frmMain
             BtExpDGN.Enabled = False
             BtExportKml.Enabled = False
         End If
-        ' The worker hands its parse error on, and it is shown here on the form's thread.
-        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then MessageBox.Show(CStr(e.Result), "PARSE ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-
-
     End Sub
 
     Private Sub BtExpDGN_Click(sender As System.Object, e As System.EventArgs) Handles BtExpDGN.Click
@@ -1002,42 +1008,7 @@ Public Class frmMain
 
     Private Sub BgwUkooa_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwUkooa.RunWorkerCompleted
 
-        Timer1.Stop()
-        ' A worker that threw left a partial track.
-        If e.Error IsNot Nothing Then IsNavParsed = False
-
-        Lpoints.Text = npoints + 1
-        Ltrack.Text = ntrack
-        Lfiles.Text = nfiles
-
-        BTparse.Enabled = True
-        If IsNavParsed Then
-
-            PB1.Image = My.Resources.statustrue
-            BTsmooth.Enabled = True
-            BTreset.Enabled = True
-            'ENABLES NAVVIEW BUTTONS
-            NavView.TsZoomIn.Enabled = True
-            NavView.TsZoomOut.Enabled = True
-            NavView.TsFitView.Enabled = True
-            NavView.TsRedraw.Enabled = True
-            NavView.TsPanView.Enabled = True
-
-        Else
-            PB1.Image = My.Resources.statusfalse
-            BTsmooth.Enabled = False
-            BTreset.Enabled = False
-        End If
-
-        If IsNavParsed = True And IsPlotSetted = True Then
-            BTview.Enabled = True
-            BtExpDGN.Enabled = True
-            BtExportKml.Enabled = True
-        Else
-            BTview.Enabled = False
-            BtExpDGN.Enabled = False
-            BtExportKml.Enabled = False
-        End If
+        ParseCompleted(e)
         ' The worker hands its record error on, and it is shown here on the form's thread.
         If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then MessageBox.Show(CStr(e.Result))
 
@@ -1169,39 +1140,7 @@ Public Class frmMain
     End Sub
 
     Private Sub BgwDavEvent_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwDavEvent.RunWorkerCompleted
-        Timer1.Stop()
-        ' A worker that threw left a partial track.
-        If e.Error IsNot Nothing Then IsNavParsed = False
-        Lpoints.Text = npoints + 1
-        Ltrack.Text = ntrack
-        Lfiles.Text = nfiles
-
-        BTparse.Enabled = True
-        If IsNavParsed Then
-            PB1.Image = My.Resources.statustrue
-            BTsmooth.Enabled = True
-            BTreset.Enabled = True
-            'ENABLES NAVVIEW BUTTONS
-            NavView.TsZoomIn.Enabled = True
-            NavView.TsZoomOut.Enabled = True
-            NavView.TsFitView.Enabled = True
-            NavView.TsRedraw.Enabled = True
-            NavView.TsPanView.Enabled = True
-        Else
-            PB1.Image = My.Resources.statusfalse
-            BTsmooth.Enabled = False
-            BTreset.Enabled = False
-        End If
-
-        If IsNavParsed = True And IsPlotSetted = True Then
-            BTview.Enabled = True
-            BtExpDGN.Enabled = True
-            BtExportKml.Enabled = True
-        Else
-            BTview.Enabled = False
-            BtExpDGN.Enabled = False
-            BtExportKml.Enabled = False
-        End If
+        ParseCompleted(e)
 
 
     End Sub
